@@ -1,0 +1,53 @@
+Imports System.Windows.Forms
+Public Class MyProgressBar
+
+
+    Private ProgValue As Integer
+    Private MaxWidth As Integer
+    Private Handle
+    Public ProgItems As List(Of ProgItem)
+    Public Maximum As Integer
+    Property Value() As Integer
+        Get
+            Return ProgValue
+        End Get
+        Set(ByVal val As Integer)
+
+            ' A value above Maximum wraps to 0 rather than being clamped.
+            If val > Maximum Then
+                val = 0
+
+            End If
+            ProgValue = val
+
+
+            Dim FillMe As Single = ProgValue * 100 / Maximum
+            ' T counts the filled cells. Example: Value 50, Maximum 100, MaxWidth 296 and a cell
+            ' width of 8 give 18.5, which converts to 18.
+            Dim T As Integer = FillMe * MaxWidth / 100 / My.Resources.ProgFilled.Width
+
+            Try
+
+                For A As Integer = 0 To T
+                    Dim I As New ProgItem
+                    I = ProgItems.Item(A)
+                    I.bmp = New Bitmap(My.Resources.ProgFilled)
+                    ProgItems.Item(A) = I
+                Next
+                ' This loop starts at T again, so item T is overwritten as unfilled and only items
+                ' 0 to T-1 show filled. An index past the list throws and ends the update before
+                ' Invalidate.
+                For A As Integer = T To ProgItems.Count - 1
+                    Dim I As New ProgItem
+                    I = ProgItems.Item(A)
+                    I.bmp = New Bitmap(My.Resources.ProgNotFilled)
+                    ProgItems.Item(A) = I
+                Next
+                Handle.Invalidate()
+            Catch ex As Exception
+
+            End Try
+        End Set
+    End Property
+
+End Class
