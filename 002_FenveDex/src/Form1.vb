@@ -881,7 +881,7 @@ Public Class Form1
     Private Sub DragMaximized(ByVal hwnd As IntPtr)
 
         Try
-            Functions.ShowWindow(hwnd, Functions.ShowWindowEnum.ShowNormal)
+            Functions.ShowWindow(hwnd, Functions.WindowShowStyle.ShowNormal)
             DragWindow(hwnd, True)
         Catch ex As Exception
 
@@ -1427,7 +1427,7 @@ Public Class Form1
             If Minimized = True Then
                 ' Windows are restored in the reverse of the list order.
                 For i As Integer = WinList.Count - 1 To 0 Step -1
-                    Functions.ShowWindow(WinList(i), Functions.ShowWindowEnum.Restore)
+                    Functions.ShowWindow(WinList(i), Functions.WindowShowStyle.Restore)
                 Next
 
             Else
@@ -1604,7 +1604,7 @@ Public Class Form1
                     Dim state As Integer = Functions.GetWindowPlacement(MspPtr.ToInt32, placement)
 
                     If placement.showCmd = 2 Then
-                        Functions.ShowWindow(MspPtr, Functions.ShowWindowEnum.Restore)
+                        Functions.ShowWindow(MspPtr, Functions.WindowShowStyle.Restore)
                         LastForWin = Nothing
                     Else
                         LastForWin = Functions.GetWindowCaption(Functions.GetForegroundWindow)

@@ -519,6 +519,11 @@ Module Functions
         Public Const MOUSEEVENTF_WHEEL As Integer = &H800
     End Class
 
+    Public Enum MouseEventFlag
+        LeftDown = mousehotkey.MOUSEEVENTF_LEFTDOWN
+        LeftUp = mousehotkey.MOUSEEVENTF_LEFTUP
+    End Enum
+
     ''' <summary>
     ''' Raises one event per low-level mouse message while the hook set in New is installed.
     ''' </summary>

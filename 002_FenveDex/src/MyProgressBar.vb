@@ -7,6 +7,19 @@ Public Class MyProgressBar
     Private Handle
     Public ProgItems As List(Of ProgItem)
     Public Maximum As Integer
+
+    ''' <summary>
+    ''' Lays one unfilled cell per ProgNotFilled width across the panel, left to right.
+    ''' </summary>
+    Public Sub New(ByVal Panel As Panel)
+        Handle = Panel
+        MaxWidth = Panel.Width
+        ProgItems = New List(Of ProgItem)
+        Dim CellWidth As Integer = My.Resources.ProgNotFilled.Width
+        For X As Integer = 0 To MaxWidth - CellWidth Step CellWidth
+            ProgItems.Add(New ProgItem With {.bmp = New Bitmap(My.Resources.ProgNotFilled), .loc = New Point(X, 0)})
+        Next
+    End Sub
     Property Value() As Integer
         Get
             Return ProgValue
