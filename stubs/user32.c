@@ -53,7 +53,7 @@ static pthread_mutex_t lock = PTHREAD_MUTEX_INITIALIZER;
 static Display *dpy;
 static Window root;
 static int has_xtest, has_wm;
-static Atom atom_post, atom_protocols, atom_delete, atom_opacity, atom_net_name, atom_utf8;
+static Atom atom_post, atom_protocols, atom_delete, atom_opacity, atom_net_name, atom_utf8, atom_state, atom_hidden;
 static XErrorHandler previous_handler;
 static int x_error;
 
@@ -95,6 +95,8 @@ static int ensure(void)
     atom_opacity = XInternAtom(dpy, "_NET_WM_WINDOW_OPACITY", False);
     atom_net_name = XInternAtom(dpy, "_NET_WM_NAME", False);
     atom_utf8 = XInternAtom(dpy, "UTF8_STRING", False);
+    atom_state = XInternAtom(dpy, "_NET_WM_STATE", False);
+    atom_hidden = XInternAtom(dpy, "_NET_WM_STATE_HIDDEN", False);
     Atom type; int format; unsigned long n, after; unsigned char *data = NULL;
     if (XGetWindowProperty(dpy, root, XInternAtom(dpy, "_NET_SUPPORTING_WM_CHECK", False), 0, 1, False,
                            XA_WINDOW, &type, &format, &n, &after, &data) == Success && data) {
@@ -142,12 +144,41 @@ static WinState *state_of(Window w, int create)
     return s;
 }
 
+static void show(Window w, WinState *s)
+{
+    XMapWindow(dpy, w);
+    if (s) s->hidden = 0;
+}
+
+/* Marks a minimized window _NET_WM_STATE_HIDDEN, as a window manager does, so that its program
+ * (Mono's Windows Forms among them) sees it minimized; and watches for it to be shown again. */
+static void minimize(Window w, WinState *s)
+{
+    XSelectInput(dpy, w, StructureNotifyMask);
+    XChangeProperty(dpy, w, atom_state, XA_ATOM, 32, PropModeAppend, (unsigned char *)&atom_hidden, 1);
+    XUnmapWindow(dpy, w);
+    s->state = 2;
+    s->hidden = 0;
+}
+
+static void unminimize(Window w, WinState *s)
+{
+    Atom type; int format; unsigned long n, after, kept = 0; unsigned char *data = NULL;
+    s->state = 1;
+    if (XGetWindowProperty(dpy, w, atom_state, 0, 64, False, XA_ATOM, &type, &format, &n, &after, &data) != Success || !data) return;
+    Atom *atoms = (Atom *)data;
+    for (unsigned long i = 0; i < n; i++)
+        if (atoms[i] != atom_hidden) atoms[kept++] = atoms[i];
+    XChangeProperty(dpy, w, atom_state, XA_ATOM, 32, PropModeReplace, data, (int)kept);
+    XFree(data);
+}
+
 /* The show state, taking back a minimize that something else has undone by mapping the window. */
 static int show_state(Window w, XWindowAttributes *a)
 {
     WinState *s = state_of(w, 0);
     if (!s) return 1;
-    if (s->state == 2 && a->map_state != IsUnmapped) s->state = 1;
+    if (s->state == 2 && a->map_state != IsUnmapped) unminimize(w, s);
     return s->state;
 }
 
@@ -156,12 +187,6 @@ static void keep_normal(WinState *s, XWindowAttributes *a)
     if (s->state != 1) return;
     s->has_normal = 1;
     s->nx = a->x; s->ny = a->y; s->nw = a->width; s->nh = a->height;
-}
-
-static void show(Window w, WinState *s)
-{
-    XMapWindow(dpy, w);
-    if (s) s->hidden = 0;
 }
 
 static KeySym vk_keysym(int vk)
@@ -261,6 +286,8 @@ static void pump_events(void)
     while (XPending(dpy)) {
         XEvent e;
         XNextEvent(dpy, &e);
+        WinState *s = e.type == MapNotify ? state_of(e.xmap.window, 0) : NULL;
+        if (s && s->state == 2) unminimize(s->w, s);   /* its program showed it again */
         if (e.type != KeyPress) continue;
         unsigned mods = e.xkey.state & (ShiftMask | ControlMask | Mod1Mask | Mod4Mask);
         for (int i = 0; i < hotkey_count; i++)
@@ -386,9 +413,7 @@ int64_t ShowWindow(intptr_t hwnd, int32_t cmd)
             break;
         case 2: case 6: case 7: case 11:
             keep_normal(s, &a);
-            XUnmapWindow(dpy, w);
-            s->state = 2;
-            s->hidden = 0;
+            minimize(w, s);
             break;
         case 3:
             keep_normal(s, &a);
@@ -400,11 +425,12 @@ int64_t ShowWindow(intptr_t hwnd, int32_t cmd)
         case 1: case 9:
             show(w, s);
             if (s->state != 1 && s->has_normal) XMoveResizeWindow(dpy, w, s->nx, s->ny, s->nw, s->nh);
+            if (s->state == 2) unminimize(w, s);
             s->state = 1;
             break;
         default:
             show(w, s);
-            if (s->state == 2) s->state = 1;
+            if (s->state == 2) unminimize(w, s);
         }
         XFlush(dpy);
     }
@@ -431,7 +457,7 @@ int32_t SetWindowPos(intptr_t hwnd, intptr_t after, int32_t x, int32_t y, int32_
             }
         }
         WinState *s = state_of(w, 0);
-        if (flags & 0x40) { show(w, s); if (s && s->state == 2) s->state = 1; }
+        if (flags & 0x40) { show(w, s); if (s && s->state == 2) unminimize(w, s); }
         if (flags & 0x80) { XUnmapWindow(dpy, w); if (s) s->hidden = 1; }
         XSync(dpy, False);
         ok = !x_error;
