@@ -14,25 +14,16 @@ Module Functions
     End Structure
 
     ''' <summary>
-    ''' Returns the first free name in the sequence gest0.jpg, gest1.jpg, and so on. It walks the
-    ''' listing in the order GetFiles returns it and stops at the first name that breaks the
-    ''' sequence. With gest0.jpg, gest1.jpg, gest3.jpg listed it returns gest2.jpg. An empty
-    ''' directory gives gest0.jpg.
+    ''' Returns the first name in the sequence gest0.jpg, gest1.jpg, and so on that does not exist
+    ''' in GesturesDirectory. With gest0.jpg, gest1.jpg, gest3.jpg there it returns gest2.jpg. An
+    ''' empty directory gives gest0.jpg.
     ''' </summary>
     Public Function SetName() As String
         Dim gestnum As Integer = 0
 
-        Dim x As String
-
-        For Each x In System.IO.Directory.GetFiles(Form1.GesturesDirectory)
-            If "gest" & gestnum & ".jpg" = System.IO.Path.GetFileName(x) Then
-                gestnum = gestnum + 1
-            Else
-                ' Any file that does not match the expected next name ends the search, including
-                ' files unrelated to gestures.
-                Return "gest" & gestnum & ".jpg"
-            End If
-        Next
+        Do While System.IO.File.Exists(System.IO.Path.Combine(Form1.GesturesDirectory, "gest" & gestnum & ".jpg"))
+            gestnum = gestnum + 1
+        Loop
 
         Return "gest" & gestnum & ".jpg"
 
