@@ -176,7 +176,8 @@ Public Class AddGesture
     End Sub
 
     Private Sub PictureBox1_MouseDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles PictureBox1.MouseDown
-        FPointX = (FPointY = 0)
+        FPointX = e.X
+        FPointY = e.Y
         FPoint = e.Location
         tick = My.Computer.Clock.TickCount
         MDown = True
