@@ -1635,6 +1635,10 @@ Public Class Form1
 
                 Functions.PressKey(Keys.LWin)
 
+            Case 14
+
+                Favorites.ShowDialog()
+
             Case 15
 
                 ' Alt and Tab are released first so the press below starts a fresh switcher. Both
