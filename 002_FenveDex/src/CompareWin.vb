@@ -156,6 +156,8 @@ Public Class CompareWin
 
     Private Sub CompareWin_Shown(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Shown
 
+        ' Load closes the form when there are too few windows; Shown may still follow.
+        If Me.IsDisposed Then Exit Sub
         Me.BringToFront()
         Me.Focus()
         ' Brings the dialog to the foreground so the list takes keyboard input at once.
