@@ -1,0 +1,90 @@
+Imports System.IO
+Imports System.Reflection
+Imports FenveDex
+
+''' <summary>The program's forms and dialogs, with the resources they read.</summary>
+Public Class FormTests
+    Inherits ProgramTest
+
+    <Fact>
+    Public Sub EveryResourceTheDesignerNamesIsThere()
+        Dim Missing = GetType(FenveDex.My.Resources.Resources).GetProperties(BindingFlags.Static Or BindingFlags.NonPublic Or BindingFlags.Public) _
+            .Where(Function(P) P.PropertyType Is GetType(Bitmap) AndAlso P.GetValue(Nothing) Is Nothing).Select(Function(P) P.Name)
+        Assert.Empty(Missing)
+    End Sub
+
+    <Fact>
+    Public Sub EveryFormThatReadsResourcesOpens()
+        Assert.NotNull(New Form1().Icon)
+        For Each Dialog As Form In {New Greeting, New AddGesture, New EditGestures, New AppSettings, New GestureProperties, New TestDiag, New CWin}
+            Using Dialog
+                Dialog.Show()
+                Pump()
+                Assert.True(Dialog.Visible, Dialog.Name)
+            End Using
+        Next
+    End Sub
+
+    <Fact>
+    Public Sub HelpAboutShowsTheProgramsTitleVersionAndDescriptionUntilOk()
+        Dim Main As Form1 = MainWindow()
+        Main.AboutToolStripMenuItem.PerformClick()
+        Dim About As AboutBox1 = Application.OpenForms.OfType(Of AboutBox1).Single()
+        Pump()
+        Assert.Equal("FenveDex", About.LabelProductName.Text)
+        Assert.Contains("1.0.0", About.LabelVersion.Text)
+        Assert.StartsWith("Turns mouse strokes into tasks", About.TextBoxDescription.Text)
+
+        About.OK_Button.PerformClick()
+        Assert.True(About.IsDisposed)
+    End Sub
+
+    <Fact>
+    Public Sub TheProgressBarFillsItsCellsLeftToRightAsTheValueRises()
+        Using Dialog As New ProgressBar
+            Dialog.Show()
+            Dim Bar As MyProgressBar = Dialog.MyProg
+            Dim CellWidth As Integer = FenveDex.My.Resources.ProgNotFilled.Width
+            Assert.Equal(Enumerable.Range(0, Dialog.Progress.Width \ CellWidth).Select(Function(i) New Point(i * CellWidth, 0)), Bar.ProgItems.Select(Function(Cell) Cell.loc))
+            Dim Filled As Color = FenveDex.My.Resources.ProgFilled.GetPixel(0, 0)
+            Dim FilledCells = Function() Bar.ProgItems.Select(Function(Cell) Cell.bmp.GetPixel(0, 0) = Filled).ToArray()
+
+            Bar.Maximum = 10
+            Bar.Value = 5
+            ' Half the panel's width in cells, rounded: 296 px give 18.5 cells of 8 px, so 18.
+            Dim Half As Integer = CInt(Dialog.Progress.Width / 2 / CellWidth)
+            Assert.Equal(Enumerable.Range(0, Bar.ProgItems.Count).Select(Function(i) i < Half), FilledCells())
+            Bar.Value = 10
+            Assert.All(FilledCells(), AddressOf Assert.True)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub AddGestureRecordsTheStrokeDrawnAndSavesItsPictureUnderANewName()
+        Dim Main As Form1 = MainWindow()
+        CallPrivate(Main, "LoadGesturess", Path.Combine(Home, "none.gest"))
+        WhenShown(Function(F) TypeOf F Is AddGesture,
+                  Sub(F)
+                      Dim Dialog = DirectCast(F, AddGesture)
+                      Dim Pad As PictureBox = Dialog.PictureBox1
+                      Dim Raise = Sub(Name As String, X As Integer, Y As Integer) GetType(Control).GetMethod(Name, BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(Pad, {New MouseEventArgs(MouseButtons.Left, 1, X, Y, 0)})
+                      ' A straight stroke right, then down, then left.
+                      Raise("OnMouseDown", 50, 100)
+                      For Each P As Point In {New Point(90, 100), New Point(130, 100), New Point(170, 100), New Point(210, 100), New Point(210, 140), New Point(210, 180), New Point(170, 180), New Point(130, 180)}
+                          Raise("OnMouseMove", P.X, P.Y)
+                      Next
+                      Raise("OnMouseUp", 130, 180)
+                      Dialog.GestureName.Text = "Right down left"
+                      Dialog.OK_Button.PerformClick()
+                  End Sub)
+
+        CallPrivate(Main, "AddGest")
+
+        Dim Added As Form1.Gesture = Main.GestList.Last()
+        Assert.Equal("RDL", Added.Directions)
+        Assert.Equal("gest6.jpg", Added.PictureLoc)
+        Assert.Equal(7, Main.GestList.Select(Function(G) G.PictureLoc).Distinct().Count())
+        Assert.Equal(7, Directory.GetFiles(Form1.GesturesDirectory, "gest*.jpg").Length)
+    End Sub
+
+End Class
