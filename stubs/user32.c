@@ -441,9 +441,13 @@ int64_t ShowWindow(intptr_t hwnd, int32_t cmd)
 int32_t SetWindowPos(intptr_t hwnd, intptr_t after, int32_t x, int32_t y, int32_t cx, int32_t cy, int32_t flags)
 {
     LOCK();
+    XWindowAttributes a;
     Window w = ensure() ? toplevel(hwnd) : 0;
     int ok = 0;
-    if (w) {
+    if (attributes(w, &a)) {
+        /* Windows' sizes take in the border, X's do not. */
+        cx -= 2 * a.border_width;
+        cy -= 2 * a.border_width;
         x_error = 0;
         if (!(flags & 0x1) && !(flags & 0x2)) XMoveResizeWindow(dpy, w, x, y, cx > 0 ? cx : 1, cy > 0 ? cy : 1);
         else if (!(flags & 0x2)) XMoveWindow(dpy, w, x, y);
