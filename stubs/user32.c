@@ -182,6 +182,14 @@ static int show_state(Window w, XWindowAttributes *a)
     return s->state;
 }
 
+/* As on Windows, a minimized window is still a visible one. */
+static int is_visible(Window w, XWindowAttributes *a)
+{
+    WinState *s = state_of(w, 0);
+    int state = show_state(w, a);
+    return a->map_state != IsUnmapped || (state == 2 && !s->hidden);
+}
+
 static void keep_normal(WinState *s, XWindowAttributes *a)
 {
     if (s->state != 1) return;
@@ -403,9 +411,8 @@ int64_t ShowWindow(intptr_t hwnd, int32_t cmd)
     Window w = ensure() ? toplevel(hwnd) : 0;
     int64_t was_visible = 0;
     if (attributes(w, &a)) {
+        was_visible = is_visible(w, &a);
         WinState *s = state_of(w, 1);
-        show_state(w, &a);
-        was_visible = a.map_state != IsUnmapped || (s->state == 2 && !s->hidden);
         switch (cmd) {
         case 0:
             XUnmapWindow(dpy, w);
@@ -562,12 +569,7 @@ int32_t IsWindowVisible(intptr_t hwnd)
     LOCK();
     XWindowAttributes a;
     Window w = ensure() ? toplevel(hwnd) : 0;
-    int visible = 0;
-    if (attributes(w, &a)) {
-        WinState *s = state_of(w, 0);
-        /* As on Windows, a minimized window is still a visible one. */
-        visible = a.map_state != IsUnmapped || (s && show_state(w, &a) == 2 && !s->hidden);
-    }
+    int visible = attributes(w, &a) && is_visible(w, &a);
     UNLOCK();
     return visible;
 }
