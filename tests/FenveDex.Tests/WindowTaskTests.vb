@@ -70,7 +70,7 @@ Public Class WindowTaskTests
         AddHandler Application.ThreadException, Record
         WhenShown(AddressOf IsMessageBox,
                   Sub(F)
-                      Said = F.Controls.Cast(Of Control).Select(Function(C) C.Text).FirstOrDefault(Function(T) T.Contains("windows")) & F.Text
+                      Said = F.Text
                       F.Close()
                   End Sub)
         Try
@@ -81,7 +81,7 @@ Public Class WindowTaskTests
         End Try
 
         Assert.Null(Failure)
-        Assert.NotNull(Said)
+        Assert.Equal("No enough windows", Said)
         Assert.All(Application.OpenForms.OfType(Of CompareWin), Sub(F) Assert.True(F.IsDisposed))
     End Sub
 
