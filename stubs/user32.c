@@ -45,6 +45,20 @@ typedef int32_t (*WNDENUMPROC)(intptr_t hwnd, intptr_t lParam);
 #define WM_HOTKEY 0x312
 #define KEYEVENTF_KEYUP 0x2
 #define WH_MOUSE_LL 14
+#define SWP_NOSIZE 0x1
+#define SWP_NOMOVE 0x2
+#define SWP_NOZORDER 0x4
+#define SWP_SHOWWINDOW 0x40
+#define SWP_HIDEWINDOW 0x80
+#define MOUSEEVENTF_MOVE 0x1
+#define MOUSEEVENTF_LEFTDOWN 0x2
+#define MOUSEEVENTF_LEFTUP 0x4
+#define MOUSEEVENTF_RIGHTDOWN 0x8
+#define MOUSEEVENTF_RIGHTUP 0x10
+#define MOUSEEVENTF_MIDDLEDOWN 0x20
+#define MOUSEEVENTF_MIDDLEUP 0x40
+#define MOUSEEVENTF_WHEEL 0x800
+#define MOUSEEVENTF_ABSOLUTE 0x8000
 
 static pthread_mutex_t lock = PTHREAD_MUTEX_INITIALIZER;
 #define LOCK() pthread_mutex_lock(&lock)
@@ -456,10 +470,10 @@ int32_t SetWindowPos(intptr_t hwnd, intptr_t after, int32_t x, int32_t y, int32_
         cx -= 2 * a.border_width;
         cy -= 2 * a.border_width;
         x_error = 0;
-        if (!(flags & 0x1) && !(flags & 0x2)) XMoveResizeWindow(dpy, w, x, y, cx > 0 ? cx : 1, cy > 0 ? cy : 1);
-        else if (!(flags & 0x2)) XMoveWindow(dpy, w, x, y);
-        else if (!(flags & 0x1)) XResizeWindow(dpy, w, cx > 0 ? cx : 1, cy > 0 ? cy : 1);
-        if (!(flags & 0x4)) {
+        if (!(flags & SWP_NOSIZE) && !(flags & SWP_NOMOVE)) XMoveResizeWindow(dpy, w, x, y, cx > 0 ? cx : 1, cy > 0 ? cy : 1);
+        else if (!(flags & SWP_NOMOVE)) XMoveWindow(dpy, w, x, y);
+        else if (!(flags & SWP_NOSIZE)) XResizeWindow(dpy, w, cx > 0 ? cx : 1, cy > 0 ? cy : 1);
+        if (!(flags & SWP_NOZORDER)) {
             if (after == 0 || after == -1) XRaiseWindow(dpy, w);
             else if (after == 1) XLowerWindow(dpy, w);
             else if (after != -2 && toplevel(after)) {
@@ -468,8 +482,8 @@ int32_t SetWindowPos(intptr_t hwnd, intptr_t after, int32_t x, int32_t y, int32_
             }
         }
         WinState *s = state_of(w, 0);
-        if (flags & 0x40) { show(w, s); if (s && s->state == 2) unminimize(w, s); }
-        if (flags & 0x80) { XUnmapWindow(dpy, w); if (s) s->hidden = 1; }
+        if (flags & SWP_SHOWWINDOW) { show(w, s); if (s && s->state == 2) unminimize(w, s); }
+        if (flags & SWP_HIDEWINDOW) { XUnmapWindow(dpy, w); if (s) s->hidden = 1; }
         XSync(dpy, False);
         ok = !x_error;
     }
@@ -741,20 +755,20 @@ void mouse_event(int64_t flags, int64_t dx, int64_t dy, int64_t data, int64_t ex
     (void)extra;
     LOCK();
     if (ensure() && has_xtest) {
-        if (flags & 0x1) {
-            if (flags & 0x8000)
+        if (flags & MOUSEEVENTF_MOVE) {
+            if (flags & MOUSEEVENTF_ABSOLUTE)
                 XTestFakeMotionEvent(dpy, DefaultScreen(dpy), (int)(dx * DisplayWidth(dpy, DefaultScreen(dpy)) / 65536),
                                      (int)(dy * DisplayHeight(dpy, DefaultScreen(dpy)) / 65536), CurrentTime);
             else
                 XTestFakeRelativeMotionEvent(dpy, (int)dx, (int)dy, CurrentTime);
         }
-        if (flags & 0x2) { injected_left_down = 1; XTestFakeButtonEvent(dpy, 1, True, CurrentTime); }
-        if (flags & 0x4) XTestFakeButtonEvent(dpy, 1, False, CurrentTime);
-        if (flags & 0x8) XTestFakeButtonEvent(dpy, 3, True, CurrentTime);
-        if (flags & 0x10) XTestFakeButtonEvent(dpy, 3, False, CurrentTime);
-        if (flags & 0x20) XTestFakeButtonEvent(dpy, 2, True, CurrentTime);
-        if (flags & 0x40) XTestFakeButtonEvent(dpy, 2, False, CurrentTime);
-        if (flags & 0x800) {
+        if (flags & MOUSEEVENTF_LEFTDOWN) { injected_left_down = 1; XTestFakeButtonEvent(dpy, 1, True, CurrentTime); }
+        if (flags & MOUSEEVENTF_LEFTUP) XTestFakeButtonEvent(dpy, 1, False, CurrentTime);
+        if (flags & MOUSEEVENTF_RIGHTDOWN) XTestFakeButtonEvent(dpy, 3, True, CurrentTime);
+        if (flags & MOUSEEVENTF_RIGHTUP) XTestFakeButtonEvent(dpy, 3, False, CurrentTime);
+        if (flags & MOUSEEVENTF_MIDDLEDOWN) XTestFakeButtonEvent(dpy, 2, True, CurrentTime);
+        if (flags & MOUSEEVENTF_MIDDLEUP) XTestFakeButtonEvent(dpy, 2, False, CurrentTime);
+        if (flags & MOUSEEVENTF_WHEEL) {
             unsigned button = (int32_t)data > 0 ? 4 : 5;
             XTestFakeButtonEvent(dpy, button, True, CurrentTime);
             XTestFakeButtonEvent(dpy, button, False, CurrentTime);
