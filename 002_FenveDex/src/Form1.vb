@@ -574,6 +574,7 @@ Public Class Form1
                     Dragged = True 'If window moved then the mouse is dragged
                     CurTick = My.Computer.Clock.TickCount
                     Direction = Nothing
+                    FPoint = Cursor.Position
                 End If
             ElseIf PixelCnt = 1 AndAlso Functions.GetForegroundWindow <> WinLocHandle Then
                 WinLocHandle = Functions.GetForegroundWindow

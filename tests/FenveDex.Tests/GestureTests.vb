@@ -1,6 +1,6 @@
 Imports FenveDex
 
-''' <summary>Strokes drawn with the activator button held, from the hook to the task they run.</summary>
+''' <summary>Strokes drawn with the activator button held or while dragging a window, from the hook to the task they run.</summary>
 Public Class GestureTests
     Inherits ProgramTest
 
@@ -31,6 +31,28 @@ Public Class GestureTests
 
         Threading.Thread.Sleep(500)
         Assert.Equal({"closest"}, OpenedLines(1))
+    End Sub
+
+    <Fact>
+    Public Sub ADragGestureIsMeasuredFromWhereTheDragStartsNotWhereTheLastStrokeEnded()
+        Dim Main As Form1 = MainWindow()
+        Main.GestList.Add(New Form1.Gesture With {.GName = "Compare", .Directions = "LURURDLD", .Task = 5, .TaskPar = "shaken", .Activator = False})
+        ' A stroke up that ends far above where the drag below begins.
+        MiddleStroke(New Point(600, 300), New Point(600, 250), New Point(600, 150))
+        Using Other As Form = OtherWindow("Drag me", New Rectangle(400, 500, 300, 200))
+            Functions.SetForegroundWindow(Other.Handle)
+            Mouse(Functions.MouseHook.WM_LBUTTONDOWN, 450, 510)
+            ' The window follows the pointer, as when its title bar is dragged, then is shaken.
+            Dim Pointer As New Point(450, 510)
+            For Each Move As Size In Enumerable.Repeat(New Size(5, 0), 7).Concat({New Size(-50, 0), New Size(0, -50), New Size(50, 0), New Size(0, -50), New Size(50, 0), New Size(0, 50), New Size(-50, 0), New Size(0, 50)})
+                Pointer += Move
+                Functions.SetWindowPos(Other.Handle, Functions.HWND_TOP, Pointer.X - 50, Pointer.Y - 10, 0, 0, Functions.SWP_NOSIZE)
+                Mouse(Functions.MouseHook.WM_MOUSEMOVE, Pointer.X, Pointer.Y)
+            Next
+            Mouse(Functions.MouseHook.WM_LBUTTONUP, Pointer.X, Pointer.Y)
+        End Using
+
+        Assert.Equal({"shaken"}, OpenedLines(1))
     End Sub
 
     <Fact>
