@@ -1010,7 +1010,7 @@ Public Class Form1
 
         Try
             If File.Exists(Target) Then
-                Dim reader As StreamReader = File.OpenText(Target)
+                Using reader As StreamReader = File.OpenText(Target)
                 Dim readLine As String
                 Dim newgest As New Gesture
                 Dim TaskInfo As String()
@@ -1100,7 +1100,7 @@ Public Class Form1
                         End If
                     End If
                 Loop Until readLine = Nothing
-                reader.Close()
+                End Using
 
             Else 'Create default file
 

@@ -43,4 +43,26 @@ Public Class PersistenceTests
         Assert.Equal({2, 4}, Key.ModF)
     End Sub
 
+    <Fact>
+    Public Sub ADamagedListFileKeepsTheGesturesReadBeforeTheDamageWhenSavedAgain()
+        Dim Main As Form1 = MainWindow()
+        Dim ListFile As String = Path.Combine(Home, "damaged.gest")
+        File.WriteAllLines(ListFile, {"#Gestures List Region", "Kept" & vbTab & "1" & vbTab & "RDL" & vbTab & "gest0.jpg" & vbTab & "18|", "Short" & vbTab & "1" & vbTab & "LDR", "#Region End"})
+        Dim Said As String = Nothing
+        WhenShown(AddressOf IsMessageBox, Sub(F)
+                                              Said = F.Text
+                                              F.Close()
+                                          End Sub)
+        CallPrivate(Main, "LoadGesturess", ListFile)
+        Assert.Equal("Error!", Said)
+
+        Using WhenShown(AddressOf IsMessageBox, Sub(F) F.Close())
+            CallPrivate(Main, "SaveGestures", ListFile)
+        End Using
+        Main.GestList.Clear()
+        CallPrivate(Main, "LoadGesturess", ListFile)
+
+        Assert.Equal({"Kept"}, Main.GestList.Select(Function(G) G.GName))
+    End Sub
+
 End Class

@@ -87,8 +87,11 @@ Public MustInherit Class ProgramTest
         Return Lines
     End Function
 
-    ''' <summary>Once a form that Match accepts is shown, hands it to Act from this thread's message loop.</summary>
-    Protected Shared Sub WhenShown(ByVal Match As Func(Of Form, Boolean), ByVal Act As Action(Of Form))
+    ''' <summary>
+    ''' Once a form that Match accepts is shown, hands it to Act from this thread's message loop.
+    ''' Disposing the timer it returns stops the wait.
+    ''' </summary>
+    Protected Shared Function WhenShown(ByVal Match As Func(Of Form, Boolean), ByVal Act As Action(Of Form)) As Timer
         Dim Timer As New Timer With {.Interval = 100}
         AddHandler Timer.Tick, Sub()
                                    Dim Shown As Form = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(F) F.Visible AndAlso Match(F))
@@ -97,7 +100,8 @@ Public MustInherit Class ProgramTest
                                    Act(Shown)
                                End Sub
         Timer.Start()
-    End Sub
+        Return Timer
+    End Function
 
     Protected Shared Function IsMessageBox(ByVal F As Form) As Boolean
         Return F.GetType().Name = "MessageBoxForm"
