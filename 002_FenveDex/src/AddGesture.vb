@@ -29,7 +29,7 @@ Public Class AddGesture
         ' VB treats Nothing as an empty string here, so an empty name or empty Directions also
         ' fails this check.
         If Me.Directions <> Nothing And Me.GestureName.Text <> Nothing Then
-            ' Task defaults to 0, so only a negative Task sends the user to the task list first.
+            ' A new gesture starts with Task -1 (Form1.AddGest), so it is sent to the task list first.
             If Me.Task > -1 Then
                 Me.DialogResult = Windows.Forms.DialogResult.OK
                 Me.Close()

@@ -1341,7 +1341,7 @@ Public Class Form1
             .TaskPar = Nothing
             .GestName = Nothing
             .GestureName.Text = Nothing
-            .Task = Nothing
+            .Task = -1
             .Activator = True
 
             .PictureBox1.Image = Nothing

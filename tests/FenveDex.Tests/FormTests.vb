@@ -63,6 +63,7 @@ Public Class FormTests
     Public Sub AddGestureRecordsTheStrokeDrawnAndSavesItsPictureUnderANewName()
         Dim Main As Form1 = MainWindow()
         CallPrivate(Main, "LoadGesturess", Path.Combine(Home, "none.gest"))
+        Dim OpenAfterCancel As Boolean, FirstTaskShown As Integer = -1
         WhenShown(Function(F) TypeOf F Is AddGesture,
                   Sub(F)
                       Dim Dialog = DirectCast(F, AddGesture)
@@ -75,6 +76,17 @@ Public Class FormTests
                       Next
                       Raise("OnMouseUp", 130, 180)
                       Dialog.GestureName.Text = "Right down left"
+                      ' No task was chosen, so OK asks for one first; Cancel there keeps the drawing.
+                      WhenShown(Function(P) TypeOf P Is GestureProperties, Sub(P) P.Close())
+                      Dialog.OK_Button.PerformClick()
+                      OpenAfterCancel = Dialog.Visible
+                      WhenShown(Function(P) TypeOf P Is GestureProperties,
+                                Sub(P)
+                                    Dim Properties = DirectCast(P, GestureProperties)
+                                    FirstTaskShown = Properties.ListBox1.SelectedIndex
+                                    Properties.ListBox1.SelectedIndex = 10
+                                    Properties.OK_Button.PerformClick()
+                                End Sub)
                       Dialog.OK_Button.PerformClick()
                   End Sub)
 
@@ -82,6 +94,9 @@ Public Class FormTests
 
         Dim Added As Form1.Gesture = Main.GestList.Last()
         Assert.Equal("RDL", Added.Directions)
+        Assert.True(OpenAfterCancel)
+        Assert.Equal(0, FirstTaskShown)
+        Assert.Equal(10, Added.Task)
         Assert.Equal("gest6.jpg", Added.PictureLoc)
         Assert.Equal(7, Main.GestList.Select(Function(G) G.PictureLoc).Distinct().Count())
         Assert.Equal(7, Directory.GetFiles(Form1.GesturesDirectory, "gest*.jpg").Length)
