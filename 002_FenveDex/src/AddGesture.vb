@@ -119,6 +119,7 @@ Public Class AddGesture
     End Sub
 
     Private Sub ToolStripButton2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButton2.Click
+        GestureProperties.Par = Me.TaskPar
         GestureProperties.ListBox1.SelectedIndex = Me.Task
         If Activator = True Then
             GestureProperties.MDown.Checked = True

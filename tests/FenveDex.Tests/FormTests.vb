@@ -102,4 +102,28 @@ Public Class FormTests
         Assert.Equal(7, Directory.GetFiles(Form1.GesturesDirectory, "gest*.jpg").Length)
     End Sub
 
+    <Fact>
+    Public Sub GesturePropertiesKeepTheEditedGesturesOwnParameterWhenThePromptIsCancelled()
+        Dim Dialog As AddGesture = FenveDex.My.MyProject.Forms.AddGesture
+        ' What the last prompt gave, for another gesture.
+        FenveDex.My.MyProject.Forms.GestureProperties.Par = "hello"
+        Dialog.Task = 5
+        Dialog.TaskPar = "http://a.example/"
+        WhenShown(Function(F) F.Text = "Type in website URL", Sub(F) F.Close())
+        ' Only the kind is changed: drawn while dragging a window.
+        WhenShown(Function(F) TypeOf F Is GestureProperties,
+                  Sub(F)
+                      DirectCast(F, GestureProperties).WinDrag.Checked = True
+                      DirectCast(F, GestureProperties).OK_Button.PerformClick()
+                  End Sub)
+        Dialog.Show()
+
+        Dialog.ToolStripButton2.PerformClick()
+
+        Dialog.Close()
+        Assert.False(Dialog.Activator)
+        Assert.Equal(5, Dialog.Task)
+        Assert.Equal("http://a.example/", Dialog.TaskPar)
+    End Sub
+
 End Class
