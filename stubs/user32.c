@@ -311,6 +311,7 @@ static void pump_events(void)
         WinState *s = e.type == MapNotify ? state_of(e.xmap.window, 0) : NULL;
         if (s && s->state == 2) unminimize(s->w, s);   /* its program showed it again */
         if (e.type != KeyPress) continue;
+        XUngrabKeyboard(dpy, CurrentTime);   /* RegisterHotKey takes no grab: keys a task sends reach the focus */
         unsigned mods = e.xkey.state & (ShiftMask | ControlMask | Mod1Mask | Mod4Mask);
         for (int i = 0; i < hotkey_count; i++)
             if (hotkeys[i].code == e.xkey.keycode && hotkeys[i].xmods == mods)
