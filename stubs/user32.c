@@ -165,10 +165,11 @@ static void show(Window w, WinState *s)
 }
 
 /* Marks a minimized window _NET_WM_STATE_HIDDEN, as a window manager does, so that its program
- * (Mono's Windows Forms among them) sees it minimized; and watches for it to be shown again. */
+ * (Mono's Windows Forms among them) sees it minimized; and watches for it to be shown again, or
+ * withdrawn by its program (Mono hides a form by unmapping its client window too). */
 static void minimize(Window w, WinState *s)
 {
-    XSelectInput(dpy, w, StructureNotifyMask);
+    XSelectInput(dpy, w, StructureNotifyMask | SubstructureNotifyMask);
     XChangeProperty(dpy, w, atom_state, XA_ATOM, 32, PropModeAppend, (unsigned char *)&atom_hidden, 1);
     XUnmapWindow(dpy, w);
     s->state = 2;
@@ -308,8 +309,10 @@ static void pump_events(void)
     while (XPending(dpy)) {
         XEvent e;
         XNextEvent(dpy, &e);
-        WinState *s = e.type == MapNotify ? state_of(e.xmap.window, 0) : NULL;
-        if (s && s->state == 2) unminimize(s->w, s);   /* its program showed it again */
+        WinState *s = e.type == MapNotify ? state_of(e.xmap.window, 0)
+                    : e.type == UnmapNotify && e.xunmap.event != e.xunmap.window ? state_of(e.xunmap.event, 0) : NULL;
+        /* Its program showed it again, or withdrew it: a window manager then drops the state. */
+        if (s && s->state == 2) unminimize(s->w, s);
         if (e.type != KeyPress) continue;
         XUngrabKeyboard(dpy, CurrentTime);   /* RegisterHotKey takes no grab: keys a task sends reach the focus */
         unsigned mods = e.xkey.state & (ShiftMask | ControlMask | Mod1Mask | Mod4Mask);
