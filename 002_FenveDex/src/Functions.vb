@@ -554,6 +554,8 @@ Module Functions
         Public Delegate Function MouseProcDelegate(ByVal nCode As Integer, ByVal wParam As Integer, ByRef lParam As MSLLHOOKSTRUCT) As Integer
 
         Public hHook As Integer, MouseHookDelegate As MouseProcDelegate
+        ' Windows calls a low-level hook on the thread that installed it, from its message loop.
+        Private HookThread As Thread, HookContext As SynchronizationContext
 
         Public Event Mouse_Move(ByVal ptLocat As System.Drawing.Point)
         Public Event Mouse_Left_Down(ByVal ptLocat As System.Drawing.Point)
@@ -568,6 +570,8 @@ Module Functions
         Public Event Mouse_Wheel(ByVal ptLocat As System.Drawing.Point, ByVal Direction As Wheel_Direction)
 
         Public Sub New()
+            HookThread = Thread.CurrentThread
+            HookContext = SynchronizationContext.Current
             MouseHookDelegate = New MouseProcDelegate(AddressOf MouseProc)
             ' The delegate is kept in the MouseHookDelegate field because native code calls it for
             ' as long as the hook is installed. If only a local held it, the garbage collector
@@ -577,6 +581,13 @@ Module Functions
         End Sub
 
         Public Function MouseProc(ByVal nCode As Integer, ByVal wParam As Integer, ByRef lParam As MSLLHOOKSTRUCT) As Integer
+            ' A message given on another thread is handed to the installing thread's message loop,
+            ' without waiting for it.
+            If HookContext IsNot Nothing AndAlso Thread.CurrentThread IsNot HookThread Then
+                Dim Info As MSLLHOOKSTRUCT = lParam
+                HookContext.Post(Sub() MouseProc(nCode, wParam, Info), Nothing)
+                Return CallNextHookEx(hHook, nCode, wParam, lParam)
+            End If
             ' Only HC_ACTION carries a valid event. Any other code must be passed on without
             ' reading lParam.
             If nCode = HC_ACTION Then

@@ -55,6 +55,26 @@ Public Class GestureTests
         Assert.Equal({"shaken"}, OpenedLines(1))
     End Sub
 
+    ''' <summary>Kept for the rest of the run: once installed, the user32 stand-in calls it from its own thread.</summary>
+    Private Shared InstalledHook As Functions.MouseHook
+
+    <Fact>
+    Public Sub TheHookRaisesItsEventsOnTheThreadThatInstalledItWhenCalledFromAnother()
+        ' As in Form1_Load, the hook is installed on the thread that runs the forms.
+        Using Owner As New Form
+            InstalledHook = New Functions.MouseHook
+        End Using
+        Dim RaisedOn As Threading.Thread = Nothing
+        AddHandler InstalledHook.Mouse_Wheel, Sub(P, Direction) RaisedOn = Threading.Thread.CurrentThread
+        Dim Watcher As New Threading.Thread(Sub() InstalledHook.MouseProc(Functions.MouseHook.HC_ACTION, Functions.MouseHook.WM_MOUSEWHEEL, New Functions.MouseHook.MSLLHOOKSTRUCT))
+
+        Watcher.Start()
+        Watcher.Join()
+        Pump()
+
+        Assert.Same(Threading.Thread.CurrentThread, RaisedOn)
+    End Sub
+
     <Fact>
     Public Sub ChkDiffe_ScoresTheShareOfExtraDirectionsAndRejectsMissingOrOutOfOrderOnes()
         Dim Main As Form1 = MainWindow()
