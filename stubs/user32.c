@@ -718,7 +718,9 @@ intptr_t SendMessageA(intptr_t hwnd, uint32_t msg, intptr_t wParam, intptr_t lPa
         XFlush(dpy);
     }
     if (w && msg == WM_NCLBUTTONDOWN && wParam == HT_CAPTION) {
-        /* The system's move loop: the window follows the pointer until the left button is up. */
+        /* The system's move loop: the window follows the pointer until the left button is up.
+         * It is then the only one that moves the window. */
+        if (drag_window == w) drag_window = 0;
         XWindowAttributes a;
         Window r, child;
         int x, y, wx, wy;
