@@ -60,6 +60,7 @@ Public Class EditGestures
                 Dim Source As Image = New Bitmap(gest.bit)
 
                 Source.Save(p)
+                Source.Dispose()
                 gest.bit.Dispose()
 
                 p = Nothing
@@ -115,10 +116,13 @@ Public Class EditGestures
             Dim GT As New NGest
             GT.Gest = gest
             Try
-                Dim stream As New System.IO.FileStream(System.IO.Path.Combine(Form1.GesturesDirectory, gest.PictureLoc),  _
+                ' The picture is copied, because an image read from a stream needs that stream open.
+                Using stream As New System.IO.FileStream(System.IO.Path.Combine(Form1.GesturesDirectory, gest.PictureLoc),  _
                   IO.FileMode.Open, IO.FileAccess.Read)
-                GT.bit = Bitmap.FromStream(stream)
-                stream.Close()
+                    Using Picture As Image = Bitmap.FromStream(stream)
+                        GT.bit = New Bitmap(Picture)
+                    End Using
+                End Using
             Catch ex As Exception
                 ' A picture that fails to load still gets an entry, which keeps the two lists
                 ' aligned.
