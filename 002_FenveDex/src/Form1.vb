@@ -322,9 +322,9 @@ Public Class Form1
 
     ''' <summary>
     ''' Activator True covers gestures drawn with the activator button held; False covers gestures
-    ''' drawn while dragging a window. With ActiveAfter off, the first acceptable gesture runs at
-    ''' once. With it on, held-button candidates are collected and only the best one runs, while
-    ''' drag gestures still run at once.
+    ''' drawn while dragging a window. An exact match runs at once and alone. Otherwise, with
+    ''' ActiveAfter off, the first acceptable gesture runs at once. With it on, held-button
+    ''' candidates are collected and only the best one runs, while drag gestures still run at once.
     ''' </summary>
     Private Sub AnalyzeNPerform(ByVal Activator As Boolean)
 
@@ -333,6 +333,8 @@ Public Class Form1
                 If temp.Directions = Direction Then 'Check for correct gesture
                     Direction = Nothing
                     PerformTasks(temp.Task, temp.TaskPar)
+                    AnalyzedGestures.Clear()
+                    Exit For
                 Else
                     Dim result As Integer = ChkDiffe(temp.Directions, Direction)
                     Select Case result
@@ -419,12 +421,12 @@ Public Class Form1
         Dim FoundAmount As Integer = 0
 
 
-        ' The search start moves up by one for each match, not to just past the position where the
-        ' match was found.
+        ' Each search starts just past the position where the last match was found, so the
+        ' elements must appear in order and none is used twice.
         For Each Direction As String In OrignalGestureList
             For i As Integer = CurrentIndex To CompareGestureList.Count - 1
                 If Direction = CompareGestureList(i) Then
-                    CurrentIndex += 1
+                    CurrentIndex = i + 1
                     DiffFound = True
                     FoundAmount += 1
                     Exit For

@@ -98,11 +98,11 @@ Public Class TestDiag
         Dim TrueFalse As Boolean = False
         Dim mainActuallNumber As Integer = 0
         For Each N As String In Orig
-            ' The search begins at the count of matches so far, not just past the last matched
-            ' index.
+            ' The search begins just past the last matched index, so tokens match in order and
+            ' none is used twice.
             For X As Integer = ResultCollector To Comp.Count - 1
                 If N = Comp.Item(X) Then
-                    ResultCollector += 1
+                    ResultCollector = X + 1
                     TrueFalse = True
                     mainActuallNumber += 1
                     Exit For

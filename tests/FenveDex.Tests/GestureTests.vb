@@ -31,6 +31,12 @@ Public Class GestureTests
 
         Threading.Thread.Sleep(500)
         Assert.Equal({"closest"}, OpenedLines(1))
+
+        ' Drawn: R L R L. "RLRL" matches exactly and runs alone, though "RLR" (25) is acceptable.
+        IO.File.Delete(Opened)
+        MiddleStroke(New Point(300, 300), New Point(340, 300), New Point(300, 301), New Point(340, 300), New Point(300, 300))
+        Threading.Thread.Sleep(500)
+        Assert.Equal({"closest"}, OpenedLines(1))
     End Sub
 
     <Fact>
@@ -82,8 +88,30 @@ Public Class GestureTests
         Assert.Equal(20, CallPrivate(Main, "ChkDiffe", "LRLR", "LRLRL"))
         Assert.Equal(50, CallPrivate(Main, "ChkDiffe", "LRLR", "LRLRLRLR"))
         Assert.Equal(100, CallPrivate(Main, "ChkDiffe", "RL", "LR"))
+        Assert.Equal(100, CallPrivate(Main, "ChkDiffe", "RDL", "RLRD"))
         ' Diagonal pairs are single directions: R is not found in RU, DL.
         Assert.Equal(100, CallPrivate(Main, "ChkDiffe", "RDL", "RUDL"))
+    End Sub
+
+    <Fact>
+    Public Sub TheTestPadPassesAStrokeInTheGesturesOrderAndFailsOneOutOfOrder()
+        Using Pad As New TestDiag With {.CmpGest = "RDL"}
+            Pad.Show()
+            Dim Draw = Sub(Points As Point())
+                           Dim Raise = Sub(Name As String, P As Point) GetType(Control).GetMethod(Name, Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(Pad.PictureBox1, {New MouseEventArgs(MouseButtons.Left, 1, P.X, P.Y, 0)})
+                           Raise("OnMouseDown", Points(0))
+                           For Each P As Point In Points.Skip(1)
+                               Raise("OnMouseMove", P)
+                           Next
+                           Raise("OnMouseUp", Points.Last)
+                       End Sub
+            ' Right, down, left, right: one direction too many.
+            Draw({New Point(50, 50), New Point(90, 50), New Point(90, 90), New Point(50, 90), New Point(90, 90)})
+            Assert.Equal("Gesture succesfully recognized! - 33% mistake percentage.", Pad.MiniText.Text)
+            ' Right, left, right, down: RD and L are there, but not in that order.
+            Draw({New Point(50, 50), New Point(90, 50), New Point(50, 50), New Point(90, 50), New Point(90, 90)})
+            Assert.Equal("Gesture failed to be recognized!", Pad.MiniText.Text)
+        End Using
     End Sub
 
 End Class
