@@ -760,14 +760,14 @@ Public Class Form1
 
     End Function
     ''' <summary>
-    ''' This returns only once After is the foreground window, calling SetForegroundWindow
-    ''' repeatedly until then.
+    ''' This returns once After is the foreground window, calling SetForegroundWindow repeatedly
+    ''' until then, or False once the system refuses it (or After is gone).
     ''' </summary>
     Private Function ForceAeroGlassBehind(ByVal After As IntPtr) As Boolean
         Try
 
             Do While Functions.GetForegroundWindow <> After
-                Functions.SetForegroundWindow(After)
+                If Not Functions.SetForegroundWindow(After) Then Return False
             Loop
             Return True
         Catch ex As Exception
@@ -1446,11 +1446,11 @@ Public Class Form1
             Functions.SetWindowPos(ForWin, Functions.HWND_TOP, 0, 0, 0, 0, Functions.SWP_NOMOVE Or Functions.SWP_NOSIZE Or Functions.SWP_SHOWWINDOW)
             Functions.BringWindowToTop(ForWin)
 
-            ' This loops until ForWin is foreground; only an exception from SetForegroundWindow
-            ' ends it early.
+            ' This loops until ForWin is foreground; a refused SetForegroundWindow (ForWin gone, or
+            ' the system said no) or an exception from it ends it early.
             Do While Functions.GetForegroundWindow <> ForWin
                 Try
-                    Functions.SetForegroundWindow(ForWin) 'Force main window foregrounded
+                    If Not Functions.SetForegroundWindow(ForWin) Then Exit Sub 'Force main window foregrounded
                 Catch ex As Exception
                     Exit Sub
                 End Try

@@ -42,6 +42,25 @@ Public Class WindowTaskTests
     End Sub
 
     <Fact>
+    Public Sub MinimizeAllEndsWhenTheCurrentWindowClosesMeanwhile()
+        Dim Main As Form1 = MainWindow()
+        ' The window and the task run on a thread of their own, so that a task that never ends
+        ' fails the test instead of stopping the run.
+        Dim Worker As New Threading.Thread(Sub()
+                                               Dim Current As Form = OtherWindow("Closing", New Rectangle(550, 50, 200, 150))
+                                               Functions.SetForegroundWindow(Current.Handle)
+                                               ' It closes while the task lets the windows react.
+                                               Current.BeginInvoke(New MethodInvoker(AddressOf Current.Close))
+                                               CallPrivate(Main, "PerformTasks", 10, Nothing)
+                                           End Sub) With {.IsBackground = True}
+        Worker.SetApartmentState(Threading.ApartmentState.STA)
+
+        Worker.Start()
+
+        Assert.True(Worker.Join(10000))
+    End Sub
+
+    <Fact>
     Public Sub CompareWindowsPutsTheSelectedWindowsSideBySide()
         Dim Main As Form1 = MainWindow()
         Using Left As Form = OtherWindow("Compare left", New Rectangle(100, 400, 200, 150)),
