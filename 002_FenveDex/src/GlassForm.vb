@@ -1,5 +1,5 @@
 Public Class GlassForm
-    Private Sub GlassForm_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub GlassForm_Shown(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Shown
         Try
             Dim m As New MARGINS()
             m = FullMargin()

@@ -61,6 +61,30 @@ Public Class WindowTaskTests
     End Sub
 
     <Fact>
+    Public Sub TheSnapPreviewFadesInOnTheScreen()
+        Dim Main As Form1 = MainWindow()
+        Main.AeroSnapEffect_Animate = 300
+        Dim Shown As New List(Of Double)
+        Using Other As Form = OtherWindow("Preview", New Rectangle(400, 300, 300, 200)),
+              Watch As New Timer With {.Interval = 20}
+            ' Each step of the fade that is on the screen.
+            AddHandler Watch.Tick, Sub()
+                                       Dim Glass As GlassForm = Application.OpenForms.OfType(Of GlassForm).FirstOrDefault()
+                                       If Glass IsNot Nothing AndAlso Functions.IsWindowVisible(Glass.Handle) Then Shown.Add(Glass.Opacity)
+                                   End Sub
+            Watch.Start()
+
+            CallPrivate(Main, "ShowAeroGlassForm", New Size(640, 800), New Point(0, 0), Other.Handle, FormWindowState.Normal)
+            Pump()
+            Pump()
+            CallPrivate(Main, "CloseAeroGlassForm")
+        End Using
+
+        Assert.Contains(Shown, Function(Opacity) Opacity > 0 AndAlso Opacity < 0.5)
+        Assert.Equal(0.5, Shown.Last(), 2)
+    End Sub
+
+    <Fact>
     Public Sub CompareWindowsPutsTheSelectedWindowsSideBySide()
         Dim Main As Form1 = MainWindow()
         Using Left As Form = OtherWindow("Compare left", New Rectangle(100, 400, 200, 150)),
