@@ -41,19 +41,20 @@ Public Class MyProgressBar
 
             Try
 
-                For A As Integer = 0 To T
+                ' Items 0 to T-1 show filled and the rest unfilled. Each resource read is a new
+                ' bitmap, which replaces the item's old one.
+                For A As Integer = 0 To T - 1
                     Dim I As New ProgItem
                     I = ProgItems.Item(A)
-                    I.bmp = New Bitmap(My.Resources.ProgFilled)
+                    I.bmp.Dispose()
+                    I.bmp = My.Resources.ProgFilled
                     ProgItems.Item(A) = I
                 Next
-                ' This loop starts at T again, so item T is overwritten as unfilled and only items
-                ' 0 to T-1 show filled. An index past the list throws and ends the update before
-                ' Invalidate.
                 For A As Integer = T To ProgItems.Count - 1
                     Dim I As New ProgItem
                     I = ProgItems.Item(A)
-                    I.bmp = New Bitmap(My.Resources.ProgNotFilled)
+                    I.bmp.Dispose()
+                    I.bmp = My.Resources.ProgNotFilled
                     ProgItems.Item(A) = I
                 Next
                 Handle.Invalidate()

@@ -21,7 +21,6 @@ Public Class ProgressBar
 
             e.Graphics.DrawImage(T.bmp, T.loc)
         Next
-        e.Graphics.Dispose()
     End Sub
 
     ''' <summary>

@@ -54,8 +54,11 @@ Public Class FormTests
             ' Half the panel's width in cells, rounded: 296 px give 18.5 cells of 8 px, so 18.
             Dim Half As Integer = CInt(Dialog.Progress.Width / 2 / CellWidth)
             Assert.Equal(Enumerable.Range(0, Bar.ProgItems.Count).Select(Function(i) i < Half), FilledCells())
+            Dim Repainted As Boolean
+            AddHandler Dialog.Progress.Invalidated, Sub() Repainted = True
             Bar.Value = 10
             Assert.All(FilledCells(), AddressOf Assert.True)
+            Assert.True(Repainted)
         End Using
     End Sub
 
