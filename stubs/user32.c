@@ -675,14 +675,14 @@ static char *title_of(intptr_t hwnd)
     return title;
 }
 
-int64_t GetWindowTextA(intptr_t hwnd, char *buffer, int64_t size)
+int32_t GetWindowTextA(intptr_t hwnd, char *buffer, int32_t size)
 {
     LOCK();
     char *title = ensure() ? title_of(hwnd) : NULL;
     UNLOCK();
-    int64_t n = 0;
+    int32_t n = 0;
     if (size > 0) {
-        if (title) { n = strlen(title); if (n > size - 1) n = size - 1; memcpy(buffer, title, n); }
+        if (title) { n = (int32_t)strlen(title); if (n > size - 1) n = size - 1; memcpy(buffer, title, n); }
         buffer[n] = 0;
     }
     free(title);
@@ -756,7 +756,7 @@ void keybd_event(uint8_t vk, uint8_t scan, int32_t flags, int32_t extra)
     UNLOCK();
 }
 
-void mouse_event(int64_t flags, int64_t dx, int64_t dy, int64_t data, int64_t extra)
+void mouse_event(uint32_t flags, int32_t dx, int32_t dy, uint32_t data, uintptr_t extra)
 {
     (void)extra;
     LOCK();
@@ -841,7 +841,7 @@ int32_t SetWindowsHookExA(int32_t id, HOOKPROC proc, int32_t module, int32_t thr
     return ok;
 }
 
-int32_t CallNextHookEx(int32_t hook, int32_t code, int32_t wParam, MSLLHOOKSTRUCT lParam)
+int32_t CallNextHookEx(int32_t hook, int32_t code, int32_t wParam, MSLLHOOKSTRUCT *lParam)
 {
     (void)hook; (void)code; (void)wParam; (void)lParam;
     return 0;

@@ -126,7 +126,7 @@ Module Functions
     Public Declare Function SetLayeredWindowAttributes Lib "user32" (ByVal hwnd As IntPtr, ByVal crey As Integer, ByVal bAlpha As Byte, ByVal dwFlags As LWA) As Boolean
 
     Public Declare Function GetWindowLong Lib "user32" Alias "GetWindowLongA" (ByVal hwnd As IntPtr, ByVal nIndex As GWL) As Integer
-    Public Declare Function GetWindowText Lib "user32" Alias "GetWindowTextA" (ByVal hwnd As IntPtr, ByVal lpString As System.Text.StringBuilder, ByVal cch As Long) As Long
+    Public Declare Function GetWindowText Lib "user32" Alias "GetWindowTextA" (ByVal hwnd As IntPtr, ByVal lpString As System.Text.StringBuilder, ByVal cch As Integer) As Integer
     Public Declare Function GetWindowTextLength Lib "user32" Alias "GetWindowTextLengthA" (ByVal hwnd As IntPtr) As Integer
     Public Declare Function GetWindowPlacement Lib "user32" (ByVal hwnd As IntPtr, ByRef Ipwndpl As WINDOWPLACEMENT) As Boolean
 
@@ -491,11 +491,11 @@ Module Functions
     Public Class mousehotkey
 
         Public Declare Sub mouse_event Lib "user32" _
-            (ByVal dwFlags As Long, _
-             ByVal dx As Long, _
-             ByVal dy As Long, _
-             ByVal cButtons As Long, _
-             ByVal dwExtraInfo As Long)
+            (ByVal dwFlags As Integer, _
+             ByVal dx As Integer, _
+             ByVal dy As Integer, _
+             ByVal cButtons As Integer, _
+             ByVal dwExtraInfo As IntPtr)
 
         'vk20 Mouse Events
 
@@ -534,7 +534,7 @@ Module Functions
         End Enum
 
         Public Declare Function SetWindowsHookEx Lib "user32" Alias "SetWindowsHookExA" (ByVal idHook As Integer, ByVal lpfn As MouseProcDelegate, ByVal hmod As Integer, ByVal dwThreadId As Integer) As Integer
-        Public Declare Function CallNextHookEx Lib "user32" (ByVal hHook As Integer, ByVal nCode As Integer, ByVal wParam As Integer, ByVal lParam As MSLLHOOKSTRUCT) As Integer
+        Public Declare Function CallNextHookEx Lib "user32" (ByVal hHook As Integer, ByVal nCode As Integer, ByVal wParam As Integer, ByRef lParam As MSLLHOOKSTRUCT) As Integer
         Public Declare Function UnhookWindowsHookEx Lib "user32" (ByVal hHook As Integer) As Integer
 
         Public Const WH_MOUSE_LL As Integer = 14
