@@ -56,15 +56,19 @@ Public Class AeroGlass
             Return GlassEnabled
         End Get
         Set(ByVal Value As Boolean)
+            Dim WasEnabled As Boolean = GlassEnabled
             GlassEnabled = Value
             If GlassEnabled Then
                 Try
                     Dim Transparent As Color
                     ' The form's colour and image are saved before being overwritten, so turning
-                    ' glass off or a failed DWM call can restore them.
-                    BackColor = New Color
-                    BackColor = GlassForm.BackColor
-                    BackgroundImage = GlassForm.BackgroundImage
+                    ' glass off or a failed DWM call can restore them. With glass already on
+                    ' (Refresh), the form shows the glass look, so the saved one is kept.
+                    If Not WasEnabled Then
+                        BackColor = New Color
+                        BackColor = GlassForm.BackColor
+                        BackgroundImage = GlassForm.BackgroundImage
+                    End If
                     ' A Transparent left at its default means no TransparencyKey is set, so black
                     ' is used for the glass area; otherwise the key colour is used.
                     If GlassForm.TransparencyKey = Transparent Then GlassForm.BackColor = Color.Black Else GlassForm.BackColor = GlassForm.TransparencyKey
