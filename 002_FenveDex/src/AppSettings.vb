@@ -29,10 +29,10 @@ Public Class AppSettings
 
     Private Sub IncPercent_LostFocus(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles IncPercent.LostFocus
         If Len(IncPercent.Text) = 0 Then IncPercent.Text = 42
-        ' Only the text before the last character must be numeric, so a value that already ends in
-        ' "%" passes. Example: "30" becomes "30%", and "abc" becomes "42%".
+        ' The text before the last character must be numeric, and the last character a digit or
+        ' "%". Example: "30" and "30%" become "30%", and "abc" and "30x" become "42%".
         If Len(IncPercent.Text) > 1 Then
-            If Not IsNumeric(Mid(IncPercent.Text, 1, Len(IncPercent.Text) - 1)) Then
+            If Not IsNumeric(Mid(IncPercent.Text, 1, Len(IncPercent.Text) - 1)) Or Not IsNumeric(Replace(Microsoft.VisualBasic.Right(IncPercent.Text, 1), "%", "0")) Then
                 IncPercent.Text = 42
             End If
         ElseIf Len(IncPercent.Text) = 1 AndAlso Not IsNumeric(IncPercent.Text) Then
