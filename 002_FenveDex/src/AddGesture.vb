@@ -101,7 +101,8 @@ Public Class AddGesture
 
     
     Private Sub AddGesture_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        FPointX = (FPointY = 0) 'reset gesture recognizer
+        FPointX = 0 'reset gesture recognizer
+        FPointY = 0
         MDown = False
         mousePath.Reset()
     End Sub

@@ -304,6 +304,7 @@ Public Class Form1
         Dim Rect As New Rectangle(0, 0, MenuStrip1.Width, MenuStrip1.Height)
         GradBrush = New LinearGradientBrush(Rect, Color.FromArgb(255, 0, 100, 255), Color.FromArgb(255, 0, 119, 255), LinearGradientMode.Vertical)
         Gr.FillRectangle(GradBrush, Rect)
+        GradBrush.Dispose()
 
     End Sub
 
@@ -314,6 +315,7 @@ Public Class Form1
         Dim Rect As New Rectangle(0, 0, Me.Width, Me.Height)
         GradBrush = New LinearGradientBrush(Rect, Color.FromArgb(255, 0, 121, 255), Color.FromArgb(255, 20, 84, 228), LinearGradientMode.Vertical)
         Gr.FillRectangle(GradBrush, Rect)
+        GradBrush.Dispose()
 
     End Sub
 #End Region
@@ -649,7 +651,7 @@ Public Class Form1
                             ElseIf RightSnapZone(Cursor.Position) Then
                                 '   Snaping window Right
 
-                                If ShowAeroGlassForm(New Size(HalfScreen, My.Computer.Screen.WorkingArea.Height), New Point(HalfScreen, My.Computer.Screen.WorkingArea.Top), ForWin) Then ForceAeroGlassBehind(ForWin)
+                                If ShowAeroGlassForm(New Size(HalfScreen, My.Computer.Screen.WorkingArea.Height), New Point(My.Computer.Screen.WorkingArea.Left + HalfScreen, My.Computer.Screen.WorkingArea.Top), ForWin) Then ForceAeroGlassBehind(ForWin)
                             ElseIf TopSnapZone(Cursor.Position) Then
                                 '   Snaping window Maximized
 
@@ -675,8 +677,7 @@ Public Class Form1
 
     ''' <summary>
     ''' Half the working-area width, truncated: 1920 gives 960 and 1365 gives 682. It comes from the
-    ''' width alone, and callers use it as an absolute X for the right half without adding
-    ''' WorkingArea.Left.
+    ''' width alone, so callers add WorkingArea.Left to it for the X of the right half.
     ''' </summary>
     Private ReadOnly Property HalfScreen() As Integer
         Get
@@ -851,7 +852,7 @@ Public Class Form1
 
 
             Functions.mousehotkey.mouse_event(Functions.MouseEventFlag.LeftDown, 0, 0, 0, 0)
-            Functions.SetWindowPos(hWnd, Functions.HWND_TOP, HalfScreen, My.Computer.Screen.WorkingArea.Top, HalfScreen, My.Computer.Screen.WorkingArea.Height, Functions.SWP_SHOWWINDOW)
+            Functions.SetWindowPos(hWnd, Functions.HWND_TOP, My.Computer.Screen.WorkingArea.Left + HalfScreen, My.Computer.Screen.WorkingArea.Top, HalfScreen, My.Computer.Screen.WorkingArea.Height, Functions.SWP_SHOWWINDOW)
             Return True
 
         Catch ex As Exception
@@ -1374,6 +1375,7 @@ Public Class Form1
                 Catch ex As Exception
                     MsgBox("Cannot save your current gesture, an error had occured: " & vbNewLine & ex.Message, MsgBoxStyle.Exclamation + 0, "Error!")
                 End Try
+                bmp.Dispose()
 
             End With
         End If
