@@ -34,7 +34,8 @@ Public Class MyProgressBar
             ProgValue = val
 
 
-            Dim FillMe As Single = ProgValue * 100 / Maximum
+            ' A Maximum of 0 (no gestures to save) fills nothing.
+            Dim FillMe As Single = If(Maximum > 0, ProgValue * 100 / Maximum, 0)
             ' T counts the filled cells. Example: Value 50, Maximum 100, MaxWidth 296 and a cell
             ' width of 8 give 18.5, which converts to 18.
             Dim T As Integer = FillMe * MaxWidth / 100 / My.Resources.ProgFilled.Width

@@ -49,6 +49,9 @@ Public Class FormTests
             Dim Filled As Color = FenveDex.My.Resources.ProgFilled.GetPixel(0, 0)
             Dim FilledCells = Function() Bar.ProgItems.Select(Function(Cell) Cell.bmp.GetPixel(0, 0) = Filled).ToArray()
 
+            ' Edit Gestures' OK with every gesture removed leaves Maximum at 0.
+            Bar.Value = 0
+            Assert.All(FilledCells(), AddressOf Assert.False)
             Bar.Maximum = 10
             Bar.Value = 5
             ' Half the panel's width in cells, rounded: 296 px give 18.5 cells of 8 px, so 18.
