@@ -73,14 +73,8 @@ Public Class FormTests
         WhenShown(Function(F) TypeOf F Is AddGesture,
                   Sub(F)
                       Dim Dialog = DirectCast(F, AddGesture)
-                      Dim Pad As PictureBox = Dialog.PictureBox1
-                      Dim Raise = Sub(Name As String, X As Integer, Y As Integer) GetType(Control).GetMethod(Name, BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(Pad, {New MouseEventArgs(MouseButtons.Left, 1, X, Y, 0)})
                       ' A straight stroke right, then down, then left.
-                      Raise("OnMouseDown", 50, 100)
-                      For Each P As Point In {New Point(90, 100), New Point(130, 100), New Point(170, 100), New Point(210, 100), New Point(210, 140), New Point(210, 180), New Point(170, 180), New Point(130, 180)}
-                          Raise("OnMouseMove", P.X, P.Y)
-                      Next
-                      Raise("OnMouseUp", 130, 180)
+                      DrawOn(Dialog.PictureBox1, New Point(50, 100), New Point(90, 100), New Point(130, 100), New Point(170, 100), New Point(210, 100), New Point(210, 140), New Point(210, 180), New Point(170, 180), New Point(130, 180))
                       Dialog.GestureName.Text = "Right down left"
                       ' No task was chosen, so OK asks for one first; Cancel there keeps the drawing.
                       WhenShown(Function(P) TypeOf P Is GestureProperties, Sub(P) P.Close())

@@ -97,19 +97,11 @@ Public Class GestureTests
     Public Sub TheTestPadPassesAStrokeInTheGesturesOrderAndFailsOneOutOfOrder()
         Using Pad As New TestDiag With {.CmpGest = "RDL"}
             Pad.Show()
-            Dim Draw = Sub(Points As Point())
-                           Dim Raise = Sub(Name As String, P As Point) GetType(Control).GetMethod(Name, Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(Pad.PictureBox1, {New MouseEventArgs(MouseButtons.Left, 1, P.X, P.Y, 0)})
-                           Raise("OnMouseDown", Points(0))
-                           For Each P As Point In Points.Skip(1)
-                               Raise("OnMouseMove", P)
-                           Next
-                           Raise("OnMouseUp", Points.Last)
-                       End Sub
             ' Right, down, left, right: one direction too many.
-            Draw({New Point(50, 50), New Point(90, 50), New Point(90, 90), New Point(50, 90), New Point(90, 90)})
+            DrawOn(Pad.PictureBox1, New Point(50, 50), New Point(90, 50), New Point(90, 90), New Point(50, 90), New Point(90, 90))
             Assert.Equal("Gesture succesfully recognized! - 33% mistake percentage.", Pad.MiniText.Text)
             ' Right, left, right, down: RD and L are there, but not in that order.
-            Draw({New Point(50, 50), New Point(90, 50), New Point(50, 50), New Point(90, 50), New Point(90, 90)})
+            DrawOn(Pad.PictureBox1, New Point(50, 50), New Point(90, 50), New Point(50, 50), New Point(90, 50), New Point(90, 90))
             Assert.Equal("Gesture failed to be recognized!", Pad.MiniText.Text)
         End Using
     End Sub

@@ -76,6 +76,16 @@ Public MustInherit Class ProgramTest
         Mouse(Functions.MouseHook.WM_MBUTTONUP, Points.Last.X, Points.Last.Y)
     End Sub
 
+    ''' <summary>Draws a stroke with the left button on a drawing pad, through its mouse handlers.</summary>
+    Protected Shared Sub DrawOn(ByVal Pad As PictureBox, ByVal ParamArray Points As Point())
+        Dim Raise = Sub(Name As String, P As Point) GetType(Control).GetMethod(Name, BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(Pad, {New MouseEventArgs(MouseButtons.Left, 1, P.X, P.Y, 0)})
+        Raise("OnMouseDown", Points(0))
+        For Each P As Point In Points.Skip(1)
+            Raise("OnMouseMove", P)
+        Next
+        Raise("OnMouseUp", Points.Last)
+    End Sub
+
     ''' <summary>The lines the test browser and Explorer wrote, once they have written Count.</summary>
     Protected Shared Function OpenedLines(ByVal Count As Integer) As String()
         Dim Lines As String() = {}
