@@ -1,4 +1,4 @@
-Public Class Class1
+Public Class GestureTracker
 
     Public Sub RecognizeGestures(ByVal x As Integer, ByVal y As Integer, ByRef FPointX As Integer, _
                                ByRef FPointY As Integer, ByRef GestList As String, _

@@ -1,5 +1,5 @@
 Imports System.IO
-Imports GestureRecognizer.Class1
+Imports GestureRecognizer.GestureTracker
 Imports Microsoft.Win32
 Imports System.Drawing.Drawing2D
 Imports System.Drawing.Imaging
@@ -67,7 +67,7 @@ Public Class Form1
     Dim RestartGesture As Single = DefaultSettings.GestureRestartTime
     Dim ActiveAfter As Boolean
     Public ShortcutKeys As New List(Of Shortcut)
-    Public RecognizeGesture As New GestureRecognizer.Class1
+    Public RecognizeGesture As New GestureRecognizer.GestureTracker
     Dim HTray As Boolean
     Dim DisableCDiag As Boolean = False
     Dim DisableACDiag As Boolean = False

@@ -2,7 +2,7 @@ Imports GestureRecognizer
 
 Public Class GestureRecognizerTests
 
-    Private ReadOnly Recognizer As New Class1
+    Private ReadOnly Recognizer As New GestureTracker
 
     ''' <summary>Feeds the points of a stroke to RecognizeGestures as Form1 does, from the press point.</summary>
     Private Function Stroke(ByVal PixelDist As Integer, ByVal ParamArray Points As Point()) As String
