@@ -1,5 +1,5 @@
 #!/bin/sh
-# Starts FenveDex under Mono, after `dotnet build 002_FenveDex/src/FenveDex.vbproj`, on the X display
+# Starts FenveDex under Mono, after `dotnet build FenveDex/src/FenveDex.vbproj`, on the X display
 # in DISPLAY. Extra arguments (such as -minimize) are passed on to the program.
 here=$(cd "$(dirname "$0")" && pwd)
 # Windows always has the key "start with Windows" reads and writes; a fresh Mono registry does not.
@@ -9,4 +9,4 @@ export MONO_IOMAP=all
 # The web browser and Windows Explorer are host programs: their stand-ins are in stubs/.
 export MONO_HELP_VIEWER="$here/stubs/browser"
 export PATH="$here/stubs:$PATH"
-exec mono "$here/002_FenveDex/src/bin/Debug/net48/FenveDex.exe" "$@"
+exec mono "$here/FenveDex/src/bin/Debug/net48/FenveDex.exe" "$@"
