@@ -28,15 +28,15 @@ Public Class AppSettings
     End Sub
 
     Private Sub IncPercent_LostFocus(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles IncPercent.LostFocus
-        If Len(IncPercent.Text) = 0 Then IncPercent.Text = 42
+        If Len(IncPercent.Text) = 0 Then IncPercent.Text = Form1.DefaultSettings.IncPercentage
         ' The text before the last character must be numeric, and the last character a digit or
         ' "%". Example: "30" and "30%" become "30%", and "abc" and "30x" become "42%".
         If Len(IncPercent.Text) > 1 Then
             If Not IsNumeric(Mid(IncPercent.Text, 1, Len(IncPercent.Text) - 1)) Or Not IsNumeric(Replace(Microsoft.VisualBasic.Right(IncPercent.Text, 1), "%", "0")) Then
-                IncPercent.Text = 42
+                IncPercent.Text = Form1.DefaultSettings.IncPercentage
             End If
         ElseIf Len(IncPercent.Text) = 1 AndAlso Not IsNumeric(IncPercent.Text) Then
-            IncPercent.Text = 42
+            IncPercent.Text = Form1.DefaultSettings.IncPercentage
         End If
         If Microsoft.VisualBasic.Right(IncPercent.Text, 1) <> "%" Then
             IncPercent.Text += "%"
@@ -47,19 +47,19 @@ Public Class AppSettings
         ' Val reads the leading number and skips the trailing "%". Example: "90%" gives 90, which
         ' resets the text to 42; 42 is at most 85, so the TextChanged this raises stops there.
         If Val(IncPercent.Text) > 85 Then
-            IncPercent.Text = 42
+            IncPercent.Text = Form1.DefaultSettings.IncPercentage
         End If
     End Sub
 
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
         If MsgBox("Are you sure you want to revert to default settings? this will erase all of your current settings!", MsgBoxStyle.YesNo, "Revert to default settings?") = MsgBoxResult.Yes Then
-            MDown.SelectedIndex = 0
-            IncPercent.Text = 42 & "%"
+            MDown.SelectedIndex = Form1.DefaultSettings.MouseActivator
+            IncPercent.Text = Form1.DefaultSettings.IncPercentage & "%"
             HTray.Checked = False
             ' NumericUpDown throws if Value is set outside Minimum..Maximum, so these defaults
             ' must stay within 10–200 and 1200–10000.
-            PixelRange.Value = 30
-            RestartGesture.Value = 2500
+            PixelRange.Value = Form1.DefaultSettings.PixelDist
+            RestartGesture.Value = Form1.DefaultSettings.GestureRestartTime
             ActiveAfter.Checked = True
             AeroSnap.Checked = True
             AeroSnapEffect.Checked = False
@@ -80,10 +80,10 @@ Public Class AppSettings
             Shortcut.VKeyCode = .VKeyCode
             Shortcut.ModF = New List(Of Integer)
             ' These values are the modifier flags that Mod2String turns back into names.
-            If .Ctrl.Checked Then Shortcut.ModF.Add(2)
-            If .Alt.Checked Then Shortcut.ModF.Add(1)
-            If .Shift.Checked Then Shortcut.ModF.Add(4)
-            If .Win.Checked Then Shortcut.ModF.Add(8)
+            If .Ctrl.Checked Then Shortcut.ModF.Add(HotKeyModifiers.MOD_CONTROL)
+            If .Alt.Checked Then Shortcut.ModF.Add(HotKeyModifiers.MOD_ALT)
+            If .Shift.Checked Then Shortcut.ModF.Add(HotKeyModifiers.MOD_SHIFT)
+            If .Win.Checked Then Shortcut.ModF.Add(HotKeyModifiers.MOD_WIN)
             Shortcuts.Add(Shortcut)
             AddShortcut2List(Shortcut)
             Shortcut = Nothing
@@ -109,10 +109,10 @@ Public Class AppSettings
 
     Private Function Mod2String(ByVal ModF As Integer) As String
         Select Case ModF
-            Case 1 : Return "Alt"
-            Case 2 : Return "Ctrl"
-            Case 4 : Return "Shift"
-            ' Any value other than 1, 2 or 4 is shown as "Win".
+            Case HotKeyModifiers.MOD_ALT : Return "Alt"
+            Case HotKeyModifiers.MOD_CONTROL : Return "Ctrl"
+            Case HotKeyModifiers.MOD_SHIFT : Return "Shift"
+            ' Any other value is shown as "Win".
             Case Else : Return "Win"
         End Select
     End Function

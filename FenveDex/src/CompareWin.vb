@@ -25,18 +25,18 @@ Public Class CompareWin
                 ' placed.
                 For Each win As IntPtr In WinList
 
-                    ShowWindow(win, 6)
+                    ShowWindow(win, WindowShowStyle.Minimize)
 
                 Next
 
-                mousehotkey.mouse_event(4, 0, 0, 0, 0)
+                mousehotkey.mouse_event(MouseEventFlag.LeftUp, 0, 0, 0, 0)
 
                 If vert.Checked Then
                     For Each t As Object In ListBox1.SelectedItems
                         Dim hwnd As IntPtr = FindMinimizedWindowByName(t.ToString)
 
-                        ShowWindow(hwnd, 9)
-                        ShowWindow(hwnd, 1)
+                        ShowWindow(hwnd, WindowShowStyle.Restore)
+                        ShowWindow(hwnd, WindowShowStyle.ShowNormal)
 
                         SetWindowPos(hwnd, HWND_TOP, nextpt.X, nextpt.Y, horiz_width, Screen.PrimaryScreen.WorkingArea.Height, SWP_SHOWWINDOW)
 
@@ -49,8 +49,8 @@ Public Class CompareWin
                         For Each t As Object In ListBox1.SelectedItems
                             Dim hwnd As IntPtr = FindMinimizedWindowByName(t.ToString)
 
-                            ShowWindow(hwnd, 9)
-                            ShowWindow(hwnd, 1)
+                            ShowWindow(hwnd, WindowShowStyle.Restore)
+                            ShowWindow(hwnd, WindowShowStyle.ShowNormal)
                             SetWindowPos(hwnd, HWND_TOP, nextpt.X, nextpt.Y, Screen.PrimaryScreen.WorkingArea.Width, verti_height, SWP_SHOWWINDOW)
 
                             nextpt.Y += verti_height
@@ -67,8 +67,8 @@ Public Class CompareWin
                         For Each t As Object In ListBox1.SelectedItems
                             Dim hwnd As IntPtr = FindMinimizedWindowByName(t.ToString)
 
-                            ShowWindow(hwnd, 9)
-                            ShowWindow(hwnd, 1)
+                            ShowWindow(hwnd, WindowShowStyle.Restore)
+                            ShowWindow(hwnd, WindowShowStyle.ShowNormal)
                             SetWindowPos(hwnd, HWND_TOP, nextpt.X, nextpt.Y, horiz_width, verti_height, SWP_SHOWWINDOW)
                             nextpt.X += horiz_width
                             j += 1

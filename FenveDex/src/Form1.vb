@@ -216,9 +216,9 @@ Public Class Form1
         LoadGesturess(DefaultListFile)
         RegisterAll()
 
-        ' &H5 is MOD_ALT Or MOD_SHIFT, so this is Alt+Shift+PageUp. Id 0 is outside RegisterAll's
-        ' numbering, and it shows the form from WndProc even when the tray icon is hidden.
-        Functions.RegisterHotKey(Me.Handle, 0, &H5, Keys.PageUp)
+        ' Alt+Shift+PageUp. Id 0 is outside RegisterAll's numbering, and it shows the form from
+        ' WndProc even when the tray icon is hidden.
+        Functions.RegisterHotKey(Me.Handle, 0, Functions.HotKeyModifiers.MOD_ALT Or Functions.HotKeyModifiers.MOD_SHIFT, Keys.PageUp)
 
         ' The form stays invisible until Shown. Form1_Shown hides to the tray for -minimize before
         ' restoring opacity, so a start with -minimize does not show the window.
@@ -463,9 +463,9 @@ Public Class Form1
             If AeroSnap = True Then
                 AeroSnapDrag = False
 
-                ' State 3 is maximized. Only then is a title-bar press armed for restore-and-drag,
+                ' Only a maximized window has a title-bar press armed for restore-and-drag,
                 ' and only when the press is more than 125 px from both sides of the working area.
-                If Functions.GetWindowState(w) = 3 Then
+                If Functions.GetWindowState(w) = Functions.WindowShowStyle.ShowMaximized Then
                     Dim TitleBar As New Functions.TITLEBARINFO
                     TitleBar.cbSize = Marshal.SizeOf(TitleBar)
                     Functions.GetTitleBarInfo(w, TitleBar)
@@ -875,7 +875,7 @@ Public Class Form1
     Private Function SnapTop(ByVal hWnd As IntPtr) As Boolean
         Try
             Functions.mousehotkey.mouse_event(Functions.MouseEventFlag.LeftDown, 0, 0, 0, 0)
-            Functions.ShowWindow(hWnd, 3) 'Maximize
+            Functions.ShowWindow(hWnd, Functions.WindowShowStyle.Maximize)
             Return True
         Catch ex As Exception
             Return False
@@ -997,7 +997,7 @@ Public Class Form1
         Try
             File.WriteAllText(Target, GestureList2Save)
         Catch ex As Exception
-            MsgBox("Error saving your gestures and shortcuts!" & vbNewLine & ex.Message, MsgBoxStyle.Exclamation + 0, "Error!")
+            MsgBox("Error saving your gestures and shortcuts!" & vbNewLine & ex.Message, MsgBoxStyle.Exclamation + MsgBoxStyle.OkOnly, "Error!")
         End Try
 
 
@@ -1164,17 +1164,17 @@ Public Class Form1
 
             End If
         Catch ex As Exception
-            MsgBox("An error occured while trying to load your last gestures and shortcuts! " & vbNewLine & ex.Message, MsgBoxStyle.Exclamation + 0, "Error!")
+            MsgBox("An error occured while trying to load your last gestures and shortcuts! " & vbNewLine & ex.Message, MsgBoxStyle.Exclamation + MsgBoxStyle.OkOnly, "Error!")
         End Try
     End Sub
 
     ''' <summary>
-    ''' &amp;H312 is WM_HOTKEY, and WParam carries the id given to RegisterHotKey. Id 0 is the
-    ''' show-window hotkey; all others come from RegisterAll.
+    ''' WM_HOTKEY's WParam carries the id given to RegisterHotKey. Id 0 is the show-window hotkey;
+    ''' all others come from RegisterAll.
     ''' </summary>
     Protected Overrides Sub WndProc(ByRef m As Message) 'Hotkey messages
         MyBase.WndProc(m)
-        If m.Msg = &H312 Then
+        If m.Msg = Functions.WM_HOTKEY Then
 
             Dim keyid As Integer = m.WParam.ToInt32 'keyid determines if the shortcuts key is to show the window or perform a task
             Select Case keyid
@@ -1373,7 +1373,7 @@ Public Class Form1
                     LocS = Nothing
                     GestList.Add(newgest)
                 Catch ex As Exception
-                    MsgBox("Cannot save your current gesture, an error had occured: " & vbNewLine & ex.Message, MsgBoxStyle.Exclamation + 0, "Error!")
+                    MsgBox("Cannot save your current gesture, an error had occured: " & vbNewLine & ex.Message, MsgBoxStyle.Exclamation + MsgBoxStyle.OkOnly, "Error!")
                 End Try
                 bmp.Dispose()
 
@@ -1417,7 +1417,7 @@ Public Class Form1
             End If
             Dim MinimizedAmount As Integer = 0
             For Each WinPtr As IntPtr In WinList 'If none of the windows in list are state 2 (minimized), then minimized is set to false
-                If Functions.GetWindowState(WinPtr) = 2 Then
+                If Functions.GetWindowState(WinPtr) = Functions.WindowShowStyle.ShowMinimized Then
                     MinimizedAmount += 1
                 End If
             Next
@@ -1438,7 +1438,7 @@ Public Class Form1
             Else
                 Functions.GetWindowsByState(WinList, False, ForWin)
                 For Each window As IntPtr In WinList
-                    Functions.ShowWindow(window, 6)
+                    Functions.ShowWindow(window, Functions.WindowShowStyle.Minimize)
                 Next
             End If
 
@@ -1472,7 +1472,7 @@ Public Class Form1
             Functions.SetLayeredWindowAttributes(ForWin, 0, Opac, Functions.LWA.Alpha)
 
         Catch ex As Exception
-            MsgBox("An error occured while trying to change your window transperent level: " & vbNewLine & ex.Message, MsgBoxStyle.Exclamation + 0, "Error!")
+            MsgBox("An error occured while trying to change your window transperent level: " & vbNewLine & ex.Message, MsgBoxStyle.Exclamation + MsgBoxStyle.OkOnly, "Error!")
         End Try
 
 
@@ -1543,17 +1543,17 @@ Public Class Form1
             Case 4
 
                 Functions.SendKeyDown(Keys.LWin)
-                ' 68 is the virtual-key code of D, so this sends Win+D.
-                Functions.SendKeyDown(68)
+                ' Win+D
+                Functions.SendKeyDown(Functions.VK_D)
                 Functions.SendKeyUp(Keys.LWin)
-                Functions.SendKeyUp(68)
+                Functions.SendKeyUp(Functions.VK_D)
 
             Case 5
 
                 Try
                     Help.ShowHelp(Me, par) 'vist url
                 Catch ex As Exception
-                    MsgBox("The requested url isn't correct, please re-edit URL address", MsgBoxStyle.Information + 0, "Error")
+                    MsgBox("The requested url isn't correct, please re-edit URL address", MsgBoxStyle.Information + MsgBoxStyle.OkOnly, "Error")
                 End Try
 
             Case 6
@@ -1582,13 +1582,12 @@ Public Class Form1
                 placement.length = Marshal.SizeOf(placement)
                 Dim state As Integer = Functions.GetWindowPlacement(W.ToInt32, placement)
 
-                ' showCmd 3 means maximized. ShowWindow 9 restores and 3 maximizes.
-                If placement.showCmd = 3 Then
+                If placement.showCmd = Functions.WindowShowStyle.ShowMaximized Then
 
-                    Functions.ShowWindow(W, 9)
+                    Functions.ShowWindow(W, Functions.WindowShowStyle.Restore)
                 Else
 
-                    Functions.ShowWindow(W, 3)
+                    Functions.ShowWindow(W, Functions.WindowShowStyle.Maximize)
                 End If
 
                 W = Nothing
@@ -1597,10 +1596,10 @@ Public Class Form1
 
             Case 9
                 ' The window is remembered by its caption text and found again with
-                ' FindWindowByName. showCmd 2 means it is still minimized.
+                ' FindWindowByName.
                 If LastForWin = Nothing And Functions.IsWindowVisible(Functions.GetForegroundWindow) Then
                     LastForWin = Functions.GetWindowCaption(Functions.GetForegroundWindow)
-                    Functions.ShowWindow(Functions.FindWindowByName(LastForWin), 6)
+                    Functions.ShowWindow(Functions.FindWindowByName(LastForWin), Functions.WindowShowStyle.Minimize)
                 Else
                     Dim placement As New Functions.WINDOWPLACEMENT
                     Dim MspPtr As IntPtr
@@ -1608,12 +1607,12 @@ Public Class Form1
                     MspPtr = Functions.FindWindowByName(LastForWin)
                     Dim state As Integer = Functions.GetWindowPlacement(MspPtr.ToInt32, placement)
 
-                    If placement.showCmd = 2 Then
+                    If placement.showCmd = Functions.WindowShowStyle.ShowMinimized Then
                         Functions.ShowWindow(MspPtr, Functions.WindowShowStyle.Restore)
                         LastForWin = Nothing
                     Else
                         LastForWin = Functions.GetWindowCaption(Functions.GetForegroundWindow)
-                        Functions.ShowWindow(Functions.GetForegroundWindow, 6)
+                        Functions.ShowWindow(Functions.GetForegroundWindow, Functions.WindowShowStyle.Minimize)
                     End If
                 End If
 
@@ -1626,14 +1625,14 @@ Public Class Form1
                     ' par is appended to the command line as it stands, without quotes.
                     Shell("explorer.exe " & par, AppWinStyle.NormalFocus)
                 Catch ex As Exception
-                    MsgBox("An error had occured while trying to open your folder: " & vbNewLine & ex.Message, MsgBoxStyle.Exclamation + 0, "Error!")
+                    MsgBox("An error had occured while trying to open your folder: " & vbNewLine & ex.Message, MsgBoxStyle.Exclamation + MsgBoxStyle.OkOnly, "Error!")
                 End Try
 
             Case 12
                 Try
                     Shell(par, AppWinStyle.NormalFocus)
                 Catch ex As Exception
-                    MsgBox("An error had occured while trying to open your application: " & vbNewLine & ex.Message, MsgBoxStyle.Exclamation + 0, "Error!")
+                    MsgBox("An error had occured while trying to open your application: " & vbNewLine & ex.Message, MsgBoxStyle.Exclamation + MsgBoxStyle.OkOnly, "Error!")
                 End Try
             Case 13
 

@@ -696,9 +696,7 @@ Module Functions
                 ' call fails and leaves the fields unset.
                 WinPlace.length = Marshal.SizeOf(WinPlace)
                 Dim Result As Integer = GetWindowPlacement(New IntPtr(Win.ToInt32), WinPlace)
-                ' showCmd 2 is the minimized show state, the same value GetWindowState callers
-                ' compare against.
-                If WinPlace.showCmd = 2 Then
+                If WinPlace.showCmd = WindowShowStyle.ShowMinimized Then
                     Return Win
                 End If
             Else
@@ -758,7 +756,7 @@ Module Functions
     End Function
 
     ''' <summary>
-    ''' Minimized True collects windows in show state 2, and False collects all others.
+    ''' Minimized True collects minimized windows, and False collects all others.
     ''' ForegroundWindow is left out of both.
     ''' </summary>
     Public Function GetWindowsByState(ByRef WinList As List(Of IntPtr), ByVal Minimized As Boolean, ByVal ForegroundWindow As IntPtr) As Boolean
@@ -772,10 +770,10 @@ Module Functions
 
             For Each hWnd As IntPtr In hWnds
 
-                If Minimized And GetWindowState(hWnd) = 2 Then
+                If Minimized And GetWindowState(hWnd) = WindowShowStyle.ShowMinimized Then
                     ResultList.Add(hWnd)
 
-                ElseIf Minimized = False And GetWindowState(hWnd) <> 2 Then
+                ElseIf Minimized = False And GetWindowState(hWnd) <> WindowShowStyle.ShowMinimized Then
                     ResultList.Add(hWnd)
                 End If
             Next
