@@ -65,7 +65,6 @@ Public Class AeroGlass
                     ' glass off or a failed DWM call can restore them. With glass already on
                     ' (Refresh), the form shows the glass look, so the saved one is kept.
                     If Not WasEnabled Then
-                        BackColor = New Color
                         BackColor = GlassForm.BackColor
                         BackgroundImage = GlassForm.BackgroundImage
                     End If

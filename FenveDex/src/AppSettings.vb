@@ -8,13 +8,8 @@ Public Class AppSettings
             ' after the list is rebuilt.
             .UnRegisterAll()
             .ShortcutKeys.Clear()
-            Dim S2 As Form1.Shortcut
             For Each S As Form1.Shortcut In Shortcuts
-                S2 = New Form1.Shortcut
-                S2 = S
-                S2.ModF = New List(Of Integer)
-                S2.ModF = S.ModF
-                .ShortcutKeys.Add(S2)
+                .ShortcutKeys.Add(S)
             Next
             .RegisterAll()
         End With
@@ -86,7 +81,6 @@ Public Class AppSettings
             If .Win.Checked Then Shortcut.ModF.Add(HotKeyModifiers.MOD_WIN)
             Shortcuts.Add(Shortcut)
             AddShortcut2List(Shortcut)
-            Shortcut = Nothing
         End With
     End Sub
     ''' <summary>
@@ -104,7 +98,6 @@ Public Class AppSettings
         Next
         TStr += S.VKeyName
         LVI.SubItems.Add(TStr)
-        TStr = Nothing
     End Sub
 
     Private Function Mod2String(ByVal ModF As Integer) As String

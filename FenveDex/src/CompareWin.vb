@@ -42,7 +42,6 @@ Public Class CompareWin
 
                         ' Windows go side by side from the left, each at full working-area height.
                         nextpt.X += horiz_width
-                        hwnd = Nothing
                     Next
                 Else
                     If horiz.Checked Then
@@ -54,7 +53,6 @@ Public Class CompareWin
                             SetWindowPos(hwnd, HWND_TOP, nextpt.X, nextpt.Y, Screen.PrimaryScreen.WorkingArea.Width, verti_height, SWP_SHOWWINDOW)
 
                             nextpt.Y += verti_height
-                            hwnd = Nothing
                         Next
                     Else
                         ' The top row holds half the selection, rounded down: 5 selected gives k =
@@ -83,7 +81,6 @@ Public Class CompareWin
                                 nextpt.Y = verti_height
                                 j = 0
                             End If
-                            hwnd = Nothing
                         Next
                     End If
                 End If
@@ -102,8 +99,7 @@ Public Class CompareWin
 
     Private Function IntToUpper(ByVal val As Single) As Integer
 
-        Dim temp = CInt(val)
-        temp = CInt(Int(val))
+        Dim temp = CInt(Int(val))
         If InStr(val, ".") > 0 And Math.Abs(val) <> 1 Then
             temp += 1
         End If
@@ -114,8 +110,7 @@ Public Class CompareWin
 
     Private Function IntToLower(ByVal val As Single) As Integer
 
-        Dim temp = CInt(val)
-        temp = CInt(Int(val))
+        Dim temp = CInt(Int(val))
         If InStr(val, ".") > 0 And Math.Abs(val) <> 1 Then
             temp += -1
         End If

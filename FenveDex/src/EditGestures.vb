@@ -56,15 +56,11 @@ Public Class EditGestures
             Try
 
                 Dim p As String = IO.Path.Combine(Form1.GesturesDirectory, gest.Gest.PictureLoc)
-                Dim pT As String = IO.Path.Combine(Form1.GesturesDirectory, "tmp.jpg")
                 Dim Source As Image = New Bitmap(gest.bit)
 
                 Source.Save(p)
                 Source.Dispose()
                 gest.bit.Dispose()
-
-                p = Nothing
-                pT = Nothing
             Catch
             End Try
         Next

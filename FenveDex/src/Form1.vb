@@ -271,14 +271,12 @@ Public Class Form1
     ''' </summary>
     Private Sub Mouse_Enter(ByVal sender As Object, ByVal e As System.EventArgs)
 
-        Dim temp = DirectCast(sender, Button)
-        temp.Image = My.Resources.ButtonOver
+        DirectCast(sender, Button).Image = My.Resources.ButtonOver
 
     End Sub
     Private Sub Mouse_Leave(ByVal sender As Object, ByVal e As System.EventArgs)
 
-        Dim temp = DirectCast(sender, Button)
-        temp.Image = My.Resources.ButtonNormal
+        DirectCast(sender, Button).Image = My.Resources.ButtonNormal
 
 
     End Sub
@@ -441,8 +439,7 @@ Public Class Form1
         Next
 
         If FoundAmount = OrignalGestureList.Count Then
-            Dim result As Integer = Int(((CompareGestureList.Count - FoundAmount) * 100) / CompareGestureList.Count)
-            Return result
+            Return Int(((CompareGestureList.Count - FoundAmount) * 100) / CompareGestureList.Count)
         Else
             Return 100 'Incorrect gesture
         End If
@@ -472,14 +469,12 @@ Public Class Form1
                     If ptLocat.X >= TitleBar.rcTitleBar.Left And ptLocat.X <= TitleBar.rcTitleBar.Right And ptLocat.Y >= TitleBar.rcTitleBar.Top And ptLocat.Y <= TitleBar.rcTitleBar.Bottom And ptLocat.X > 125 And ptLocat.X < My.Computer.Screen.WorkingArea.Width - 125 Then
                         AeroSnapDrag = True
                     End If
-                    TitleBar = Nothing
                 End If
 
 
             End If
 
             LDown = True
-            w = Nothing
         End If
         If MouseActivator = MIndex.LeftMouse Then MouseActivatorDown()
     End Sub
@@ -506,7 +501,6 @@ Public Class Form1
                     SnapTop(w)
                 End If
             End If
-            w = Nothing
         End If
 
         Dragged = False
@@ -665,8 +659,6 @@ Public Class Form1
                 End If
 
             End If
-
-            ForWin = Nothing
         End If
 
     End Sub
@@ -781,8 +773,7 @@ Public Class Form1
     ''' </summary>
     Private Function Rect2Size(ByVal R As Functions.RECT) As Size
 
-        Dim Siz As New Size(R.Right - R.Left, R.Bottom - R.Top)
-        Return Siz
+        Return New Size(R.Right - R.Left, R.Bottom - R.Top)
 
     End Function
     ''' <summary>
@@ -906,9 +897,6 @@ Public Class Form1
                 ' a title bar 800 px wide and cursor X at 1000, the window's left edge lands at
                 ' 600. The 1 x 1 size is ignored because of SWP_NOSIZE.
                 Functions.SetWindowPos(hWnd, Functions.HWND_TOP, Cursor.Position.X - (x * 0.5), Cursor.Position.Y - (y * 0.5), 1, 1, Functions.SWP_NOSIZE)
-                x = Nothing
-                y = Nothing
-                WinTitleBar = Nothing
             End If
 
             Functions.ReleaseCapture()
@@ -1057,9 +1045,6 @@ Public Class Form1
                                     newgest.TaskPar = TaskInfo(1)
                                     GestList.Add(newgest)
 
-                                    gestinfo = Nothing
-                                    TaskInfo = Nothing
-                                    newgest = Nothing
                                 End If
                             Loop
                         ElseIf LCase(readLine) = "#shortcuts list region" Then
@@ -1092,11 +1077,6 @@ Public Class Form1
                                     newshortcut.TaskPar = skeys(1)
 
                                     ShortcutKeys.Add(newshortcut)
-
-                                    shortcutinfo = Nothing
-                                    temp = Nothing
-                                    skeys = Nothing
-                                    newshortcut = Nothing
 
                                 End If
                             Loop
@@ -1228,9 +1208,6 @@ Public Class Form1
 
         ShortcutKeys.Clear()
         ShortcutKeys.AddRange(newlist)
-        newlist.Clear()
-        newlist = Nothing
-        newid = Nothing
 
     End Sub
 
@@ -1262,16 +1239,16 @@ Public Class Form1
     Private Sub SaveSettings()
 
         Dim newregkey As RegistryKey = Registry.CurrentUser.OpenSubKey("SOFTWARE\Lanvitro\Mouse Shaker", True)
-        newregkey.SetValue("MouseActivator", Int(MouseActivator))
-        newregkey.SetValue("IncPercent", Int(IncorrectPercentage))
+        newregkey.SetValue("MouseActivator", MouseActivator)
+        newregkey.SetValue("IncPercent", IncorrectPercentage)
         newregkey.SetValue("GestureTime", Int(RestartGesture))
-        newregkey.SetValue("PixelDist", Int(PixelDist))
+        newregkey.SetValue("PixelDist", PixelDist)
 
         newregkey.SetValue("HideTray", Int(HTray))
         newregkey.SetValue("ActiveAfter", Int(ActiveAfter))
         newregkey.SetValue("AeroSnap", Int(AeroSnap))
         newregkey.SetValue("AeroSnapEffect", Int(AeroSnapEffect))
-        newregkey.SetValue("AeroSnapEffect_Animate", Int(AeroSnapEffect_Animate))
+        newregkey.SetValue("AeroSnapEffect_Animate", AeroSnapEffect_Animate)
         newregkey.Close()
 
     End Sub
@@ -1370,7 +1347,6 @@ Public Class Form1
                 Try
                     Dim LocS As String = Path.Combine(GesturesDirectory, newgest.PictureLoc)
                     bmp.Save(LocS, ImageFormat.Jpeg)
-                    LocS = Nothing
                     GestList.Add(newgest)
                 Catch ex As Exception
                     MsgBox("Cannot save your current gesture, an error had occured: " & vbNewLine & ex.Message, MsgBoxStyle.Exclamation + MsgBoxStyle.OkOnly, "Error!")
@@ -1521,15 +1497,12 @@ Public Class Form1
                         DisableACDiag = CWin.ShowDiag.Checked
                         ChangeABooleanSetting(DisableACDiag, "DisableACDiag")
 
-                        Dim MainHandle As IntPtr
-                        ' MainHandle is IntPtr.Zero here and is passed as the window to spare.
-                        CloseAllWindows(MainHandle)
+                        CloseAllWindows(IntPtr.Zero)
 
                     End If
                 Else
 
-                    Dim MainHandle As IntPtr
-                    CloseAllWindows(MainHandle)
+                    CloseAllWindows(IntPtr.Zero)
 
                 End If
             Case 3
@@ -1576,11 +1549,10 @@ Public Class Form1
 
 
             Case 8
-                Dim W As New IntPtr
-                W = Functions.GetForegroundWindow
+                Dim W As IntPtr = Functions.GetForegroundWindow
                 Dim placement As New Functions.WINDOWPLACEMENT
                 placement.length = Marshal.SizeOf(placement)
-                Dim state As Integer = Functions.GetWindowPlacement(W.ToInt32, placement)
+                Functions.GetWindowPlacement(W, placement)
 
                 If placement.showCmd = Functions.WindowShowStyle.ShowMaximized Then
 
@@ -1589,10 +1561,6 @@ Public Class Form1
 
                     Functions.ShowWindow(W, Functions.WindowShowStyle.Maximize)
                 End If
-
-                W = Nothing
-                placement = Nothing
-                state = Nothing
 
             Case 9
                 ' The window is remembered by its caption text and found again with
@@ -1605,7 +1573,7 @@ Public Class Form1
                     Dim MspPtr As IntPtr
                     placement.length = Marshal.SizeOf(placement)
                     MspPtr = Functions.FindWindowByName(LastForWin)
-                    Dim state As Integer = Functions.GetWindowPlacement(MspPtr.ToInt32, placement)
+                    Functions.GetWindowPlacement(MspPtr, placement)
 
                     If placement.showCmd = Functions.WindowShowStyle.ShowMinimized Then
                         Functions.ShowWindow(MspPtr, Functions.WindowShowStyle.Restore)

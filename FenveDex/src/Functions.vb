@@ -636,7 +636,7 @@ Module Functions
     ''' Clears WinList first and fills it with the filtered windows, minus ExceptWin. When no window
     ''' qualifies, WinList stays empty and the result is False.
     ''' </summary>
-    Public Function GetWindows(ByVal ExceptWin As Integer, ByRef WinList As List(Of IntPtr)) As Boolean
+    Public Function GetWindows(ByVal ExceptWin As IntPtr, ByRef WinList As List(Of IntPtr)) As Boolean
 
         WinHandles.Clear()
         WinList.Clear()
@@ -648,7 +648,7 @@ Module Functions
                 ' Only the first handle equal to ExceptWin is removed. The loop has to be left
                 ' right after the Remove, because changing a list during For Each makes the next
                 ' step throw.
-                If Win = CType(ExceptWin, IntPtr) Then
+                If Win = ExceptWin Then
                     WinHandles.Remove(Win)
                     Exit For
                 End If
@@ -695,7 +695,7 @@ Module Functions
                 ' length must hold the structure size before GetWindowPlacement is called, or the
                 ' call fails and leaves the fields unset.
                 WinPlace.length = Marshal.SizeOf(WinPlace)
-                Dim Result As Integer = GetWindowPlacement(New IntPtr(Win.ToInt32), WinPlace)
+                GetWindowPlacement(Win, WinPlace)
                 If WinPlace.showCmd = WindowShowStyle.ShowMinimized Then
                     Return Win
                 End If
@@ -746,7 +746,7 @@ Module Functions
 
             Dim WinPlace As New WINDOWPLACEMENT
             WinPlace.length = Marshal.SizeOf(WinPlace)
-            Dim Result As Integer = GetWindowPlacement(New IntPtr(hWnd.ToInt32), WinPlace)
+            GetWindowPlacement(hWnd, WinPlace)
             Return WinPlace.showCmd
 
         Catch ex As Exception
@@ -787,11 +787,6 @@ Module Functions
             Else
                 GetWindowsByState = False
             End If
-
-            hWnds.Clear()
-            hWnds = Nothing
-            ResultList.Clear()
-            ResultList = Nothing
 
         Catch ex As Exception
             ' An exception returns Nothing, which reads as False for this Boolean result.

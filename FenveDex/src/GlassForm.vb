@@ -1,8 +1,7 @@
 Public Class GlassForm
     Private Sub GlassForm_Shown(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Shown
         Try
-            Dim m As New MARGINS()
-            m = FullMargin()
+            Dim m As MARGINS = FullMargin()
             DwmExtendFrameIntoClientArea(sender.Handle, m)
             ' Black renders as glass over the extended frame; on failure, Control colour.
             sender.BackColor = Color.Black

@@ -45,15 +45,13 @@ Public Class MyProgressBar
                 ' Items 0 to T-1 show filled and the rest unfilled. Each resource read is a new
                 ' bitmap, which replaces the item's old one.
                 For A As Integer = 0 To T - 1
-                    Dim I As New ProgItem
-                    I = ProgItems.Item(A)
+                    Dim I As ProgItem = ProgItems.Item(A)
                     I.bmp.Dispose()
                     I.bmp = My.Resources.ProgFilled
                     ProgItems.Item(A) = I
                 Next
                 For A As Integer = T To ProgItems.Count - 1
-                    Dim I As New ProgItem
-                    I = ProgItems.Item(A)
+                    Dim I As ProgItem = ProgItems.Item(A)
                     I.bmp.Dispose()
                     I.bmp = My.Resources.ProgNotFilled
                     ProgItems.Item(A) = I

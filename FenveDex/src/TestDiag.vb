@@ -116,8 +116,7 @@ Public Class TestDiag
         Next
 
         If mainActuallNumber = Orig.Count Then
-            Dim NumberCollector As Integer = Int(((Comp.Count - mainActuallNumber) * 100) / Comp.Count)
-            Return NumberCollector
+            Return Int(((Comp.Count - mainActuallNumber) * 100) / Comp.Count)
         End If
     End Function
 
