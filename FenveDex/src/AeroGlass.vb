@@ -18,12 +18,12 @@ Public Class AeroGlass
         Dim cxLeftWidth As Integer
         Dim cxRightWidth As Integer
         Dim cyTopHeight As Integer
-        Dim cyButtomheight As Integer
+        Dim cyBottomHeight As Integer
         Public Sub New(ByVal cxL As Integer, ByVal cxR As Integer, ByVal cyT As Integer, ByVal cyB As Integer)
             cxLeftWidth = cxL
             cxRightWidth = cxR
             cyTopHeight = cyT
-            cyButtomheight = cyB
+            cyBottomHeight = cyB
         End Sub
     End Structure
     Public Property GlassArea() As MARGINS

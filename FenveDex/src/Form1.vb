@@ -410,35 +410,35 @@ Public Class Form1
         '  ---If return value is 100, then the 2 gestures are different 
         '  ---If return value is less than 100, then the 2 gestures are similar 
 
-        Dim OrignalGestureList As New List(Of String)
-        RecognizeGesture.TurnGestIn2List(OriginalGesture, OrignalGestureList)
+        Dim OriginalGestureList As New List(Of String)
+        RecognizeGesture.TurnGestIn2List(OriginalGesture, OriginalGestureList)
 
         Dim CompareGestureList As New List(Of String)
         RecognizeGesture.TurnGestIn2List(CompareGesture, CompareGestureList)
 
         Dim CurrentIndex As Integer = 0
-        Dim DiffFound As Boolean = False
+        Dim Found As Boolean = False
         Dim FoundAmount As Integer = 0
 
 
         ' Each search starts just past the position where the last match was found, so the
         ' elements must appear in order and none is used twice.
-        For Each Direction As String In OrignalGestureList
+        For Each Direction As String In OriginalGestureList
             For i As Integer = CurrentIndex To CompareGestureList.Count - 1
                 If Direction = CompareGestureList(i) Then
                     CurrentIndex = i + 1
-                    DiffFound = True
+                    Found = True
                     FoundAmount += 1
                     Exit For
                 End If
             Next
-            If DiffFound = False Then
+            If Found = False Then
                 Return 100
             End If
-            DiffFound = False
+            Found = False
         Next
 
-        If FoundAmount = OrignalGestureList.Count Then
+        If FoundAmount = OriginalGestureList.Count Then
             Return Int(((CompareGestureList.Count - FoundAmount) * 100) / CompareGestureList.Count)
         Else
             Return 100 'Incorrect gesture
@@ -1570,13 +1570,13 @@ Public Class Form1
                     Functions.ShowWindow(Functions.FindWindowByName(LastForWin), Functions.WindowShowStyle.Minimize)
                 Else
                     Dim placement As New Functions.WINDOWPLACEMENT
-                    Dim MspPtr As IntPtr
+                    Dim LastWin As IntPtr
                     placement.length = Marshal.SizeOf(placement)
-                    MspPtr = Functions.FindWindowByName(LastForWin)
-                    Functions.GetWindowPlacement(MspPtr, placement)
+                    LastWin = Functions.FindWindowByName(LastForWin)
+                    Functions.GetWindowPlacement(LastWin, placement)
 
                     If placement.showCmd = Functions.WindowShowStyle.ShowMinimized Then
-                        Functions.ShowWindow(MspPtr, Functions.WindowShowStyle.Restore)
+                        Functions.ShowWindow(LastWin, Functions.WindowShowStyle.Restore)
                         LastForWin = Nothing
                     Else
                         LastForWin = Functions.GetWindowCaption(Functions.GetForegroundWindow)

@@ -10,7 +10,7 @@ Module Functions
         Dim cxLeftWidth As Integer
         Dim cxRightWidth As Integer
         Dim cyTopHeight As Integer
-        Dim cyButtomheight As Integer
+        Dim cyBottomHeight As Integer
     End Structure
 
     ''' <summary>
@@ -123,20 +123,20 @@ Module Functions
     Public Declare Function SetForegroundWindow Lib "user32" (ByVal hWnd As IntPtr) As Boolean
     Public Declare Function SetWindowLong Lib "user32" Alias "SetWindowLongA" (ByVal hwnd As IntPtr, ByVal nIndex As GWL, ByVal dwNewLong As WS_EX) As Long
 
-    Public Declare Function SetLayeredWindowAttributes Lib "user32" (ByVal hwnd As IntPtr, ByVal crey As Integer, ByVal bAlpha As Byte, ByVal dwFlags As LWA) As Boolean
+    Public Declare Function SetLayeredWindowAttributes Lib "user32" (ByVal hwnd As IntPtr, ByVal crKey As Integer, ByVal bAlpha As Byte, ByVal dwFlags As LWA) As Boolean
 
     Public Declare Function GetWindowLong Lib "user32" Alias "GetWindowLongA" (ByVal hwnd As IntPtr, ByVal nIndex As GWL) As Integer
     Public Declare Function GetWindowText Lib "user32" Alias "GetWindowTextA" (ByVal hwnd As IntPtr, ByVal lpString As System.Text.StringBuilder, ByVal cch As Integer) As Integer
     Public Declare Function GetWindowTextLength Lib "user32" Alias "GetWindowTextLengthA" (ByVal hwnd As IntPtr) As Integer
-    Public Declare Function GetWindowPlacement Lib "user32" (ByVal hwnd As IntPtr, ByRef Ipwndpl As WINDOWPLACEMENT) As Boolean
+    Public Declare Function GetWindowPlacement Lib "user32" (ByVal hwnd As IntPtr, ByRef lpwndpl As WINDOWPLACEMENT) As Boolean
 
     Public Declare Function IsWindowVisible Lib "user32" (ByVal hwnd As IntPtr) As Boolean
-    Public Declare Function FindWindow Lib "user32" Alias "FindWindowA" (<MarshalAs(UnmanagedType.VBByRefStr)> ByRef IpClassName As String, <MarshalAs(UnmanagedType.VBByRefStr)> ByRef IpWindowName As String) As IntPtr
+    Public Declare Function FindWindow Lib "user32" Alias "FindWindowA" (<MarshalAs(UnmanagedType.VBByRefStr)> ByRef lpClassName As String, <MarshalAs(UnmanagedType.VBByRefStr)> ByRef lpWindowName As String) As IntPtr
 
     Public Declare Function GetParent Lib "user32" (ByVal hWnd As IntPtr) As Integer
 
-    Public Declare Function EnumWindows Lib "user32" (ByVal IpEnumFunc As EnumWindowsProc, ByVal IParam As IntPtr) As Boolean
-    Public Delegate Function EnumWindowsProc(ByVal hWnd As IntPtr, ByVal IParam As IntPtr) As Boolean
+    Public Declare Function EnumWindows Lib "user32" (ByVal lpEnumFunc As EnumWindowsProc, ByVal lParam As IntPtr) As Boolean
+    Public Delegate Function EnumWindowsProc(ByVal hWnd As IntPtr, ByVal lParam As IntPtr) As Boolean
 
     Public Declare Function GetWindow Lib "user32" (ByVal hWnd As IntPtr, ByVal uCmd As UInt32) As IntPtr
 
@@ -151,7 +151,7 @@ Module Functions
     Public Declare Auto Function RegisterHotKey Lib "user32" (ByVal hWnd As IntPtr, ByVal id As Integer, ByVal fsModifiers As Integer, ByVal vk As Integer) As Boolean
     Public Declare Auto Function UnregisterHotKey Lib "user32" (ByVal hWnd As IntPtr, ByVal id As Integer) As Boolean
 
-    Public Declare Function SendMessage Lib "user32" Alias "SendMessageA" (ByVal hWnd As IntPtr, ByVal Msg As UInt32, ByVal wParam As IntPtr, ByVal IParam As IntPtr) As IntPtr
+    Public Declare Function SendMessage Lib "user32" Alias "SendMessageA" (ByVal hWnd As IntPtr, ByVal Msg As UInt32, ByVal wParam As IntPtr, ByVal lParam As IntPtr) As IntPtr
 
     Public Declare Function ReleaseCapture Lib "user32" () As Boolean
     Public Declare Sub keybd_event Lib "user32" (ByVal bvk As Byte, ByVal bScan As Byte, ByVal dwFlags As Integer, ByVal dwExtraInfo As Integer)
@@ -298,7 +298,7 @@ Module Functions
         fu.cxLeftWidth = -1
         fu.cxRightWidth = -1
         fu.cyTopHeight = -1
-        fu.cyButtomheight = -1
+        fu.cyBottomHeight = -1
         Return fu
     End Function
 
@@ -705,7 +705,7 @@ Module Functions
         Next
     End Function
 
-    Function WinCallBack(ByVal hWnd As IntPtr, ByVal IParam As IntPtr) As Boolean
+    Function WinCallBack(ByVal hWnd As IntPtr, ByVal lParam As IntPtr) As Boolean
 
         Dim ExStyle As Integer = GetWindowLong(hWnd, GWL.ExStyle)
 

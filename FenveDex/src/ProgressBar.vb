@@ -16,7 +16,7 @@ Public Class ProgressBar
     ''' Draws every cell bitmap at its stored location. MyProg is created in Load, so this handler
     ''' relies on painting only happening after Load.
     ''' </summary>
-    Private Sub RedProgress_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles Progress.Paint
+    Private Sub Progress_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles Progress.Paint
         For Each T As ProgItem In MyProg.ProgItems
 
             e.Graphics.DrawImage(T.bmp, T.loc)

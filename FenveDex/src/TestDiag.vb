@@ -94,29 +94,29 @@ Public Class TestDiag
         Dim Comp As New List(Of String)
         TurnGestIn2List(CompareGesture, Comp)
 
-        Dim ResultCollector As Integer = 0
-        Dim TrueFalse As Boolean = False
-        Dim mainActuallNumber As Integer = 0
+        Dim CurrentIndex As Integer = 0
+        Dim Found As Boolean = False
+        Dim FoundAmount As Integer = 0
         For Each N As String In Orig
             ' The search begins just past the last matched index, so tokens match in order and
             ' none is used twice.
-            For X As Integer = ResultCollector To Comp.Count - 1
+            For X As Integer = CurrentIndex To Comp.Count - 1
                 If N = Comp.Item(X) Then
-                    ResultCollector = X + 1
-                    TrueFalse = True
-                    mainActuallNumber += 1
+                    CurrentIndex = X + 1
+                    Found = True
+                    FoundAmount += 1
                     Exit For
                 End If
             Next
-            If TrueFalse = False Then
+            If Found = False Then
                 Return 100
             Else
-                TrueFalse = False
+                Found = False
             End If
         Next
 
-        If mainActuallNumber = Orig.Count Then
-            Return Int(((Comp.Count - mainActuallNumber) * 100) / Comp.Count)
+        If FoundAmount = Orig.Count Then
+            Return Int(((Comp.Count - FoundAmount) * 100) / Comp.Count)
         End If
     End Function
 
