@@ -1002,87 +1002,87 @@ Public Class Form1
         Try
             If File.Exists(Target) Then
                 Using reader As StreamReader = File.OpenText(Target)
-                Dim readLine As String
-                Dim newgest As New Gesture
-                Dim TaskInfo As String()
-                Dim gestinfo As String()
-                Dim shortcutinfo As String()
-                Dim newshortcut As New Shortcut
-                Dim modif As String
-                Dim skeys As String()
+                    Dim readLine As String
+                    Dim newgest As New Gesture
+                    Dim TaskInfo As String()
+                    Dim gestinfo As String()
+                    Dim shortcutinfo As String()
+                    Dim newshortcut As New Shortcut
+                    Dim modif As String
+                    Dim skeys As String()
 
-                ' The loop ends when ReadLine returns Nothing at end of file. It also ends at the
-                ' first empty line, because an empty String equals Nothing in Visual Basic
-                ' comparisons. A blank line therefore stops reading any later section.
-                Do
-                    readLine = reader.ReadLine
+                    ' The loop ends when ReadLine returns Nothing at end of file. It also ends at the
+                    ' first empty line, because an empty String equals Nothing in Visual Basic
+                    ' comparisons. A blank line therefore stops reading any later section.
+                    Do
+                        readLine = reader.ReadLine
 
-                    If Not Mid(readLine, 1, 1) = ";" Then 'Dont load comments
-                        If LCase(readLine) = "#gestures list region" Then
-                            Do
-                                readLine = reader.ReadLine 'reading list of gestures
-                                If LCase(readLine) = "#region end" Then Exit Do
-                                If Not Mid(readLine, 1, 1) = ";" Then
+                        If Not Mid(readLine, 1, 1) = ";" Then 'Dont load comments
+                            If LCase(readLine) = "#gestures list region" Then
+                                Do
+                                    readLine = reader.ReadLine 'reading list of gestures
+                                    If LCase(readLine) = "#region end" Then Exit Do
+                                    If Not Mid(readLine, 1, 1) = ";" Then
 
-                                    ' A gesture line needs five tab-separated fields and a "|" in
-                                    ' the fifth. A blank or short line inside a section, or a
-                                    ' section with no "#Region End" before end of file, raises an
-                                    ' index error. That error lands in the Catch below, and only
-                                    ' the entries already added are kept.
-                                    gestinfo = Split(readLine, vbTab)
+                                        ' A gesture line needs five tab-separated fields and a "|" in
+                                        ' the fifth. A blank or short line inside a section, or a
+                                        ' section with no "#Region End" before end of file, raises an
+                                        ' index error. That error lands in the Catch below, and only
+                                        ' the entries already added are kept.
+                                        gestinfo = Split(readLine, vbTab)
 
-                                    newgest.GName = gestinfo(0)
-                                    newgest.Activator = gestinfo(1)
-                                    ' Stored directions are upper-cased on load. Gestures added
-                                    ' through AddGest keep the case AddGesture gives them.
-                                    newgest.Directions = UCase(gestinfo(2))
-                                    newgest.PictureLoc = gestinfo(3)
-                                    ' Only the text between the first and second "|" becomes
-                                    ' TaskPar, so anything after a second "|" in a parameter is
-                                    ' lost on reload.
-                                    TaskInfo = Split(gestinfo(4), "|")
-                                    newgest.Task = TaskInfo(0)
-                                    newgest.TaskPar = TaskInfo(1)
-                                    GestList.Add(newgest)
+                                        newgest.GName = gestinfo(0)
+                                        newgest.Activator = gestinfo(1)
+                                        ' Stored directions are upper-cased on load. Gestures added
+                                        ' through AddGest keep the case AddGesture gives them.
+                                        newgest.Directions = UCase(gestinfo(2))
+                                        newgest.PictureLoc = gestinfo(3)
+                                        ' Only the text between the first and second "|" becomes
+                                        ' TaskPar, so anything after a second "|" in a parameter is
+                                        ' lost on reload.
+                                        TaskInfo = Split(gestinfo(4), "|")
+                                        newgest.Task = TaskInfo(0)
+                                        newgest.TaskPar = TaskInfo(1)
+                                        GestList.Add(newgest)
 
-                                End If
-                            Loop
-                        ElseIf LCase(readLine) = "#shortcuts list region" Then
-                            Do
-                                readLine = reader.ReadLine 'reading list of shortcuts
-                                If LCase(readLine) = "#region end" Then Exit Do
-                                If Not Mid(readLine, 1, 1) = ";" Then
+                                    End If
+                                Loop
+                            ElseIf LCase(readLine) = "#shortcuts list region" Then
+                                Do
+                                    readLine = reader.ReadLine 'reading list of shortcuts
+                                    If LCase(readLine) = "#region end" Then Exit Do
+                                    If Not Mid(readLine, 1, 1) = ";" Then
 
-                                    Dim temp() As String
-                                    ' A shortcut line needs four tab-separated fields, with a "|"
-                                    ' in the second and fourth. The same index-error rule as for
-                                    ' gestures applies.
-                                    shortcutinfo = Split(readLine, vbTab)
+                                        Dim temp() As String
+                                        ' A shortcut line needs four tab-separated fields, with a "|"
+                                        ' in the second and fourth. The same index-error rule as for
+                                        ' gestures applies.
+                                        shortcutinfo = Split(readLine, vbTab)
 
-                                    newshortcut.SName = shortcutinfo(0)
-                                    temp = Split(shortcutinfo(1), "|")
-                                    newshortcut.VKeyCode = temp(0)
-                                    newshortcut.VKeyName = temp(1)
+                                        newshortcut.SName = shortcutinfo(0)
+                                        temp = Split(shortcutinfo(1), "|")
+                                        newshortcut.VKeyCode = temp(0)
+                                        newshortcut.VKeyName = temp(1)
 
-                                    newshortcut.ModF = New List(Of Integer)
-                                    ' This iterates the characters of the field, one modifier per
-                                    ' digit. An empty field gives an empty list, and the hotkey is
-                                    ' then registered with no modifier.
-                                    For Each modif In shortcutinfo(2)
-                                        newshortcut.ModF.Add(modif)
-                                    Next
+                                        newshortcut.ModF = New List(Of Integer)
+                                        ' This iterates the characters of the field, one modifier per
+                                        ' digit. An empty field gives an empty list, and the hotkey is
+                                        ' then registered with no modifier.
+                                        For Each modif In shortcutinfo(2)
+                                            newshortcut.ModF.Add(modif)
+                                        Next
 
-                                    skeys = Split(shortcutinfo(3), "|")
-                                    newshortcut.Task = skeys(0)
-                                    newshortcut.TaskPar = skeys(1)
+                                        skeys = Split(shortcutinfo(3), "|")
+                                        newshortcut.Task = skeys(0)
+                                        newshortcut.TaskPar = skeys(1)
 
-                                    ShortcutKeys.Add(newshortcut)
+                                        ShortcutKeys.Add(newshortcut)
 
-                                End If
-                            Loop
+                                    End If
+                                Loop
+                            End If
                         End If
-                    End If
-                Loop Until readLine = Nothing
+                    Loop Until readLine = Nothing
                 End Using
 
             Else 'Create default file
